@@ -1,0 +1,9 @@
+Partial Class dormevanPallet
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        '
+        'pallet
+        '
+        Me.ResumeLayout(False)
+    End Sub
+End Class

@@ -1,0 +1,16 @@
+Partial Class dormevanTextBox
+
+    Private Sub InitializeComponent()
+        ' 
+        ' TsasTextBox
+        ' 
+
+        Me.SuspendLayout()
+        Me.ResumeLayout(False)
+
+
+        Call SetDefaultControlStyles()
+
+    End Sub
+
+End Class
