@@ -39,9 +39,9 @@ Public Class frmAOControl
             .SubItems.Add(xmlNodo.GetAttribute("NOMBRE"))
             ' These three empty subitems reserve columns 5 to 7, which LoadAOList and CleanAOItem
             ' index directly.
-            .SubItems.Add(Nothing)
-            .SubItems.Add(Nothing)
-            .SubItems.Add(Nothing)
+            .SubItems.Add(CStr(Nothing))
+            .SubItems.Add(CStr(Nothing))
+            .SubItems.Add(CStr(Nothing))
         End With
     End Sub
 #End Region

@@ -4,6 +4,8 @@ Public Class frmBorrarMes
         eBorrarMes
         eInicializar
         eEstadisticas
+        ResetCounter = eInicializar ' the names LM uses for these two modes
+        ViewList = eEstadisticas
     End Enum
     ''' <summary>
     ''' Must be set before the form is shown, because Load reads it to choose the title, the layout

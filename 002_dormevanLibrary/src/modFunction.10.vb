@@ -8,24 +8,15 @@ Imports System.Windows.Forms
 Public Module modFunction
 
 #Region "Declarations"
-    Private Enum eExcelAlignment
-        TopLeft = -4160 + 4108 ' -52
-        TopCenter = -4160 + 4108 + 10
-        TopRight = -4160 + 4108 + 20
-        MiddleLeft = -4160 + 4108 + 30
-        MiddleCenter = -4160 + 4108 + 40
-        MiddleRight = -4160 + 4108 + 50
-        BottomLeft = -4160 + 4108 + 60
-        BottomCenter = -4160 + 4108 + 70
-        BottomRight = -4160 + 4108 + 80
-    End Enum
     Public sPrinterName As String
     Private objHojaExcel As Object
-    Public dSchoolVisitDay As DayOfWeek
-    Public nFixX, nFixY As Integer
-    Public bNumberDate As Boolean
-    Private MiddleLeft As eExcelAlignment
-    Public nMaxTitleLength As Integer
+    ''' <summary>DISCURSOS/@ID of the parts that AddAsigText places on the week's sheet.</summary>
+    Private Enum esTipoAsignacion
+        Visita = 1
+        PresentacionPreguntas = 2
+        SeaHerramientasMinisterio = 3
+        NecesidadesLocales = 4
+    End Enum
 #End Region
 
 
@@ -161,7 +152,7 @@ Public Module modFunction
             prn.AddText(Print.Fields.Sala, CStr(Sala))
             prn.AddText(Print.Fields.Titulo, Titulo)
 
-            prn.g()
+            prn.Print()
             Return True
         Catch ex As Exception
             Return False

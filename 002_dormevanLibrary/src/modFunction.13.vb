@@ -10,11 +10,6 @@ Imports melteLix
 
 Partial Public Module modFunction
 
-    Public Enum eSystemLocation
-        es_CR = 0
-        en_US = 1
-    End Enum
-
 
 #Region "Archivos"
 
@@ -278,12 +273,6 @@ Public Structure RECT
         Public bottom As Integer
     End Structure
 
-    Private Enum eExcelAlignment
-        eAlignmentMiddleCenter = -4108
-        eAlignmentMiddleLeft = -4131
-        eAlignmentMiddleRight = -4152
-    End Enum
-
     Public Enum eImage
         iAdd2 = 0
         iCancel2 = 1
@@ -327,6 +316,15 @@ Public Structure RECT
         iBrowser = 39
         iExcel = 40
         iWord = 41
+        ' Names the screens of LM and School use, each on the picture of the same role.
+        asignar = iAsign : Automatic = iProcess : borrar = iDel : aceptar = iCheck : Modificar = iModify
+        cancelar = iCancel : cerrar = iClose : calificar = iCalif : imprimir = iPrint : tabla = iTable
+        seguimiento = iPeople : AdjuntarArchivos = iFolder : AgregarArchivos = iFolder2 : Hide = iRightArrow
+        Add = iAdd : Remove = iDel : Close = iClose : Print = iPrint : TextAdds = iTextSheet : AddMonth = iProcess
+        Entregar = iMails : Visit = iProcess2 : Refresh = iRefresh : [Exit] = iClose : Estados = iCheck
+        right = iRightArrow : cancel = iCancel : NextBlue = iRightArrow : BackBlue = iLeftArrow : PrintBlue = iPrint
+        View = iPreview : CalendarBlue = iProgram : dDelete = iDel : dClose = iClose : dPrint = iPrint
+        Guardar = iSave : Salir = iClose : Delete = iDel : Edit = iModify : NuevoMes = iProcess : Abrir = iFolder
     End Enum
 
     Public Enum eTipoOffice
@@ -338,6 +336,8 @@ Public Structure RECT
         eClock = 1
         ePrint = 2
         eIni = 3
+        ' Names the screens of LM and School use: the start information, printing slips, progress.
+        ewInformation = eIni : ShowInfo = eIni : Assigments = ePrint : Progress = eClock : dProgram = eClock
     End Enum
 
     Public Sub ReleaseMemmory()

@@ -7,9 +7,6 @@ Partial Public Module modFunction
 
 #Region "Public Vars"
 
-    <DllImport("user32.dll")> Private Function SendMessage(ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As RECT) As Integer
-    End Function
-
 #End Region
 
 #Region "Cargar Datos Generales del Estudiante"
@@ -691,10 +688,9 @@ Partial Public Module modFunction
                 r.top = i
                 r.left = 0
 
-                ' LVM_GETSUBITEMRECT reads the subitem index from top and the rectangle kind from
-                ' left (0 asks for the whole bounds), then writes the subitem rectangle back into
-                ' r, which is why both are set before every call.
-                Dim res As Integer = SendMessage(listView1.Handle, LVM_GETSUBITEMRECT, li.Index, r)
+                ' The subitem's own bounds give the rectangle LVM_GETSUBITEMRECT gave (user32 is not
+                ' there under Mono).
+                r.left = si.Bounds.Left : r.right = si.Bounds.Right
 
                 ' A point left of the first subitem's rectangle is taken as column 0; -1 means no
                 ' item or no column under the point.

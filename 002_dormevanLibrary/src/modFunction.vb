@@ -36,25 +36,8 @@ Partial Public Module modFunction
 
     End Enum
 
-    Public Enum ExcelColor
-        Black = 0
-        White = 1
-        Red = 3
-        Green = 4
-        Blue = 5
-        Yellow = 6
-        Magenta = 7
-        Cyan = 8
-        DarkRed = 9
-        DarkGreen = 10
-        DarkBlue = 11
-        DarkYellow = 12
-        DarkMagenta = 13
-        DarkCyan = 14
-        Gray25 = 15
-        Gray50 = 16
-        Gray75 = 17
-        DarkGray = 18
+    Public Enum eXLLineStyle
+        xlContinuous = 1
     End Enum
 
     Public NormalColor As ExcelColor = ExcelColor.Black
@@ -108,13 +91,6 @@ Partial Public Module modFunction
     Public bTouchScreen As Boolean = False
     Public nTouchFontSize As Integer = 10
 
-    Public Enum eTipoOffice
-        etoEspanol
-        etoIngles
-        etoFrances
-        etoPortugues
-        etoSueco
-    End Enum
     Public Tipo_Office As eTipoOffice = eTipoOffice.etoEspanol
 
     Public Enum eSystemLocation
