@@ -48,7 +48,7 @@ Partial Public Class frmEscAsignar
         ' The form opens on the school day nearest to today.
         Me.dtFecha.Value = NearWeekDay(Now, dSchoolDay)
 
-        ReleaseMemmory()
+        modFunction.ReleaseMemmory()
 
         ' When prior grading is on, exercises and conclusion start checked. Alter applies the same
         ' default when it clears the fields.
@@ -130,7 +130,7 @@ Partial Public Class frmEscAsignar
         LViewColumnAutoSize(lvLista, Nothing)
         lvLista.EndUpdate()
 
-        ReleaseMemmory()
+        modFunction.ReleaseMemmory()
 
         CargaParteTouch()
     End Sub

@@ -110,7 +110,7 @@ Friend Class frmLogin
 
     Private Sub btRecuperacion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btRecuperacion.Click
         Try
-            Dim gmail As New EMailHelper
+            Dim gmail As New dormevan.Library.EMailHelper
             Dim smsg As String
             smsg = "Buenas" & vbLf
             smsg &= "Usted nos ha solicitado su password de ingreso al dormevanSchool." & vbLf
