@@ -120,7 +120,7 @@ Partial Class dormevanComboAnoMes
         Me.paPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.paPanel.Controls.Add(Me.lvMeses)
         Me.paPanel.Controls.Add(Me.paTop)
-        Me.paPanel.CurveMode = System.Drawing.Drawing2D.CornerCurveMode.None
+        Me.paPanel.CurveMode = CornerCurveMode.None
         resources.ApplyResources(Me.paPanel, "paPanel")
         Me.paPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
         Me.paPanel.Name = "paPanel"

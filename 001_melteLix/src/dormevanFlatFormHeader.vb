@@ -178,6 +178,17 @@ Partial Public Class dormevanFlatFormHeader
     Private Sub child_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If _MoveForm Then Me.MouseMoveHandler(e)
     End Sub
+    Protected Sub MouseDownHandler(ByVal e As System.Windows.Forms.MouseEventArgs)
+        If _MoveForm Then
+            ' A left press starts the drag; MouseMoveHandler moves the form by the cursor's
+            ' offset from this anchor point.
+            If e.Button = MouseButtons.Left Then
+                isMoving = True
+                moveAnchorPoint = New Point(e.X, e.Y)
+            End If
+            MyBase.OnMouseDown(e)
+        End If
+    End Sub
     Protected Sub MouseMoveHandler(ByVal e As System.Windows.Forms.MouseEventArgs)
         If _MoveForm Then
             If isMoving Then

@@ -235,6 +235,18 @@ Public Class dormevanInfoPanel
     End Sub
 
     ''' <summary>
+    ''' Handle replication of MouseDown to Form: a left press starts moving the Form
+    ''' </summary>
+    Protected Sub MouseDownHandler(ByVal e As MouseEventArgs)
+        If e.Button = MouseButtons.Left Then
+            isMoving = True
+            moveAnchorPoint = New Point(e.X, e.Y)
+        End If
+
+        MyBase.OnMouseDown(e)
+    End Sub
+
+    ''' <summary>
     ''' Handle replication of MouseMove to Form when moving, so Form can be moved
     ''' </summary>
     Protected Sub MouseMoveHandler(ByVal e As MouseEventArgs)

@@ -327,10 +327,7 @@ Public Property SelectedColor() As Color
             Dim i As Integer
             For i = 1 To item.SubItems.Count - 1
                 subItem = item.SubItems(i)
-                Dim bounds As New Funciones.RECT
-                bounds.top = i
-                bounds.left = 0
-                Dim res As Integer = Funciones.SendMessage(listView1.Handle, 4152, item.Index, bounds)
+                Dim bounds As Rectangle = subItem.Bounds
 
                 If pt.X < bounds.left Then   ' click is left of first subitem bounds
                     subItem = item.SubItems(0)

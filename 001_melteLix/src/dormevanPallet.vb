@@ -30,7 +30,7 @@ Public Class dormevanPallet
         For i = 1 To 12 * 18
             ' Example: a swatch at x 3, y 2 starts at (50, 18). The 24 by 16 cell leaves a 4 pixel
             ' gap.
-            g.FillRectangle(New SolidBrush(pallet_colors(i)._color), (pallet_colors(i)._x - 1) * 24 + 2, (pallet_colors(i)._y - 1) * 16 + 2, 20, 12)
+            g.FillRectangle(New SolidBrush(pallet_colors(i).Color), (pallet_colors(i)._x - 1) * 24 + 2, (pallet_colors(i)._y - 1) * 16 + 2, 20, 12)
             If i = selected Then
                 pen = New Pen(Color.Black, 2)
                 pen2 = New Pen(Color.White, 1)

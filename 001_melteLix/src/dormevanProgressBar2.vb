@@ -688,7 +688,7 @@ Public Class dormevanProgressBar2
                                 g.FillRectangle(New SolidBrush(_BarColor), BarBox)
                             Next
                         Case BarTypeConstants.Gradient
-                            g.FillRectangle(New LinearGradientBrush(BarBox, BackColor, _BarColor, LinearGradientMode.Horizontal), BarBox)
+                            g.FillRectangle(New LinearGradientBrush(BarBox, BackColor, _BarColor, Drawing2D.LinearGradientMode.Horizontal), BarBox)
                         Case BarTypeConstants.Bar
                             ' The marker is _BarWidth pixels wide and ends at the fill edge. Near
                             ' the start its left edge goes negative and the bitmap clips it.
@@ -770,8 +770,8 @@ Public Class dormevanProgressBar2
                             Dim bottomRec As New Rectangle(1, CType(b.Height / 2, Integer), BarWidth, b.Height - 2)
                             ' The top half fades from the bar color to the scaled color and the
                             ' bottom half back, giving the rounded look.
-                            g.FillRectangle(New LinearGradientBrush(topRec, BaseColor, LightBaseColor, LinearGradientMode.Vertical), topRec)
-                            g.FillRectangle(New LinearGradientBrush(bottomRec, LightBaseColor, BaseColor, LinearGradientMode.Vertical), bottomRec)
+                            g.FillRectangle(New LinearGradientBrush(topRec, BaseColor, LightBaseColor, Drawing2D.LinearGradientMode.Vertical), topRec)
+                            g.FillRectangle(New LinearGradientBrush(bottomRec, LightBaseColor, BaseColor, Drawing2D.LinearGradientMode.Vertical), bottomRec)
                         Case BarTypeConstants.LED
                             Dim SegmentWidth As Integer = b.Height - 5
                             ' The LED images are 4 px smaller than the Height - 5 slot, so Height

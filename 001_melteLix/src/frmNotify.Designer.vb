@@ -77,7 +77,7 @@ Partial Friend Class frmNotify
         Me.paBody.Controls.Add(Me.paTop)
         Me.paBody.CurveMode = melteLix.CornerCurveMode.None
         resources.ApplyResources(Me.paBody, "paBody")
-        Me.paBody.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.paBody.GradientMode = LinearGradientMode.Horizontal
         Me.paBody.Name = "paBody"
         '
         'lblText
@@ -103,7 +103,7 @@ Partial Friend Class frmNotify
         Me.paTop.BorderWidth = 0
         Me.paTop.Controls.Add(Me.lblTitle)
         Me.paTop.CurveMode = melteLix.CornerCurveMode.None
-        Me.paTop.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.paTop.GradientMode = LinearGradientMode.Vertical
         Me.paTop.Name = "paTop"
         '
         'lblTitle
