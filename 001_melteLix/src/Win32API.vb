@@ -19,8 +19,10 @@ Namespace Global.dormevan
         Private Shared ReadOnly mGraphics As New Dictionary(Of IntPtr, Graphics)
 
         ''' <summary>
-        ''' Screen rectangle of the control whose handle is hWnd, border included. An unknown
-        ''' handle gives an empty rectangle and False.
+        ''' Screen rectangle of the area that GetWindowDC paints on for the control whose handle is
+        ''' hWnd: a device context from a window handle covers the client area, so the callers'
+        ''' frame of this size lies along the client edges. An unknown handle gives an empty
+        ''' rectangle and False.
         ''' </summary>
         Public Shared Function GetWindowRect(ByVal hWnd As IntPtr, ByRef lpRect As RECT) As Boolean
             Dim ctl As Control = Control.FromHandle(hWnd)
@@ -28,8 +30,7 @@ Namespace Global.dormevan
                 lpRect = New RECT
                 Return False
             End If
-            Dim r As Rectangle = ctl.Bounds
-            If ctl.Parent IsNot Nothing Then r = ctl.Parent.RectangleToScreen(r)
+            Dim r As Rectangle = ctl.RectangleToScreen(ctl.ClientRectangle)
             lpRect.Left = r.Left
             lpRect.Top = r.Top
             lpRect.Right = r.Right

@@ -116,14 +116,17 @@ Public Class dormevanPanel
         Dim rect As Rectangle = ClientRectangle
         If rect.Width <= 0 OrElse rect.Height <= 0 Then Return
 
-        ' The corners cut away by the curves show the parent's colour.
-        If _Curvature > 0 AndAlso _CurveMode <> CornerCurveMode.None AndAlso Parent IsNot Nothing Then
-            Using b As New SolidBrush(Parent.BackColor)
-                g.FillRectangle(b, rect)
-            End Using
+        ' The corners cut away by the curves show the parent's colour; only curves are smoothed,
+        ' so square edges stay sharp.
+        If _Curvature > 0 AndAlso _CurveMode <> CornerCurveMode.None Then
+            If Parent IsNot Nothing Then
+                Using b As New SolidBrush(Parent.BackColor)
+                    g.FillRectangle(b, rect)
+                End Using
+            End If
+            g.SmoothingMode = SmoothingMode.AntiAlias
         End If
 
-        g.SmoothingMode = SmoothingMode.AntiAlias
         Using path As GraphicsPath = GetPath(New Rectangle(0, 0, rect.Width - 1, rect.Height - 1))
             If BackgroundImage IsNot Nothing Then
                 ' The base paints BackColor and the image in its layout, clipped to the outline.
