@@ -1,3 +1,5 @@
+Imports System.Configuration
+Imports System.Net.Configuration
 Imports System.Net.Mail
 
 ''' <summary>
@@ -15,6 +17,13 @@ Public Class EMailHelper
             Using Message As New MailMessage(From, Recipient, Subject, Body), Client As New SmtpClient()
                 If Cc <> Nothing Then Message.CC.Add(Cc)
                 If Bcc <> Nothing Then Message.Bcc.Add(Bcc)
+                ' Mono's SmtpClient reads only the network settings of the section, so the delivery
+                ' method and the pickup folder are applied here.
+                Dim Settings As SmtpSection = ConfigurationManager.GetSection("system.net/mailSettings/smtp")
+                If Settings IsNot Nothing Then
+                    Client.DeliveryMethod = Settings.DeliveryMethod
+                    Client.PickupDirectoryLocation = Settings.SpecifiedPickupDirectory.PickupDirectoryLocation
+                End If
                 Client.Send(Message)
             End Using
             Return True

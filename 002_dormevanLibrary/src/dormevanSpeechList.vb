@@ -34,6 +34,9 @@ Public Class dormevanSpeechList
         ' stay at the bottom.
         Tile.BringToFront()
         Tile.AjustaEntrada()
+        ' AjustaEntrada grows the tile while its inner list shows a scroll bar; under Mono none shows
+        ' while the tile is too small, so the tile is also made as tall as its labels.
+        Tile.Height = Math.Max(Tile.Height, Tile.lblParte.Height + Tile.lblAsignados.Height + Tile.lblDetalle.Height + 25)
     End Sub
 
 End Class
