@@ -490,7 +490,7 @@ Partial Public Class frmEscAsignar
     End Sub
 
     Private Sub lvLista_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvLista.ColumnClick
-        LViewOrder(Me.lvLista, e.Column, ListViewColumnSort.TipoCompare.Cadena, SortOrder.None)
+        LViewOrder(Me.lvLista, e.Column, Library.ListViewColumnSort.TipoCompare.Cadena, SortOrder.None)
     End Sub
 
 #End Region

@@ -712,11 +712,11 @@ Public Class frmTabla
         Dim Columna As ColumnHeader
         Me.lvTabla.BeginUpdate()
         If Not Me.ckReOrder.Checked Then
-            Me.lvTabla.ListViewItemSorter = New ListViewComparer(1, SortOrder.Ascending)
+            Me.lvTabla.ListViewItemSorter = New Library.ListViewComparer(1, SortOrder.Ascending)
             Me.lvTabla.Sort()
         Else
             For Each Columna In Me.lvTabla.Columns
-                Me.lvTabla.ListViewItemSorter = New ListViewComparer(Columna.Index, _
+                Me.lvTabla.ListViewItemSorter = New Library.ListViewComparer(Columna.Index, _
                         SortOrder.Ascending)
                 Me.lvTabla.Sort()
             Next
