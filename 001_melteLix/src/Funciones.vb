@@ -42,6 +42,14 @@ Imports System.Runtime.InteropServices
         RightBottom
         LeftTop
         LeftBottom
+        ''' <summary>
+        ''' Shown in place at the bottom right corner, without sliding. The names below it are
+        ''' other callers' names for existing directions: Up rises from the bottom right corner,
+        ''' dwFromRightToLeft comes in from the right edge at the bottom.
+        ''' </summary>
+        NotMove
+        Up = BottomRight
+        dwFromRightToLeft = RightBottom
     End Enum
     Enum eIconDisplay
         People
@@ -75,6 +83,17 @@ Imports System.Runtime.InteropServices
         SystemQuestion = 106
         SystemWarning = 107
         SystemWinLogo = 108
+
+        ''' <summary>
+        ''' Other callers' names for the pictures above. NoIcon (also eNone) shows no picture.
+        ''' </summary>
+        eInformation = Info
+        eHand = Hand
+        eCaution = SystemWarning
+        eUser = People
+        dwInformation = Info
+        NoIcon = -1
+        eNone = NoIcon
 
     End Enum
 

@@ -257,6 +257,11 @@ Partial Friend Class frmNotify
                 Thread.Sleep(10)
             Next
             GoTo timer
+        ElseIf _Direction = eMoveDirection.NotMove Then
+            ' Shown at once at the bottom right corner, without sliding.
+            Me.Left = Screen.PrimaryScreen.Bounds.Width - (Me.Width + 10)
+            Me.Top = Screen.PrimaryScreen.Bounds.Height - (Me.Height + 10)
+            GoTo timer
         Else
             ' An unknown direction leaves the form visible where it was, with bVisible already
             ' True and no timer started.
@@ -368,6 +373,9 @@ Partial Friend Class frmNotify
     Private Sub AssigIcon(ByVal Icon As eIconDisplay)
         Dim ico As System.Drawing.Icon = System.Drawing.SystemIcons.Information
 
+        ' NoIcon leaves the popup without a picture.
+        picImg.Visible = (Icon <> eIconDisplay.NoIcon)
+        If Icon = eIconDisplay.NoIcon Then Return
         ' Values 100 to 108 pick a system icon shown at its own size. Any other value is used
         ' as an ImageList index, 0 to 16 in the designer list.
         If CInt(Icon) >= 100 AndAlso CInt(Icon) <= 108 Then
