@@ -12,7 +12,7 @@ Public Class Form1
                 Try
                     ' Launch errors are ignored, and End then exits whether or not the companion
                     ' started.
-                    Shell(Path.Combine(Application.StartupPath, "dormevan.lm.exe"), AppWinStyle.NormalFocus)
+                    Shell(locallm, AppWinStyle.NormalFocus)
                 Catch ex As Exception
 
                 End Try
