@@ -55,6 +55,7 @@ Public Class dormevanOfficeMenus
     Friend Sub DrawItem(ByVal item As MenuItem, ByVal e As DrawItemEventArgs, ByVal intImageIndex As Integer)
         Dim g As Graphics = e.Graphics
         Dim rct As Rectangle = e.Bounds
+        If rct.Width <= 0 OrElse rct.Height <= 0 Then Exit Sub ' hidden items come with an empty rectangle
         Dim blnSelected As Boolean = (e.State And (DrawItemState.Selected Or DrawItemState.HotLight)) <> 0
         Dim blnEnabled As Boolean = item.Enabled AndAlso (e.State And (DrawItemState.Disabled Or DrawItemState.Grayed)) = 0
         Dim clrText As Color = If(blnEnabled, SystemColors.MenuText, SystemColors.GrayText)
