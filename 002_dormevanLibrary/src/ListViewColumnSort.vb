@@ -11,10 +11,10 @@ Public Class ListViewColumnSort
         Cadena
         Numero
         Fecha
-        Texto = Cadena ' names School's lists use; dNumChars: fewer characters first, then text
+        Texto = Cadena ' names School's lists use
         Text = Cadena
         FechaAlt = Fecha
-        dNumChars
+        dNumChars = Fecha ' frmPrintPCalificar's date column
     End Enum
 #Region " Métodos generales "
     Public Sub New()
@@ -80,9 +80,6 @@ Public Class ListViewColumnSort
                 Catch
                     Return (String.Compare(itemId, itemId1, True) * UnoIncremento)
                 End Try
-            Case TipoCompare.dNumChars
-                If Len(itemId) <> Len(itemId1) Then Return (Len(itemId).CompareTo(Len(itemId1)) * UnoIncremento)
-                Return (String.Compare(itemId, itemId1, True) * UnoIncremento)
             Case Else
                 Return (String.Compare(itemId, itemId1, True) * UnoIncremento)
         End Select
