@@ -268,11 +268,12 @@ Public Class frmMantEst
                 bSaved = True
                 bAllSaved = True
                 'Ricarico i dati originali
-                LoadTotalData()
+                Cancelar()
             Else
                 btGuardar_Click(sender, e)
             End If
         End If
+        LoadData(LoadID(Me.cboCategorias.Text)) ' rows and nNoDiscursos as the data now stand
 
         If nNoDiscursos > 0 Then
             Dim varResp As DialogResult
@@ -449,6 +450,8 @@ Public Class frmMantEst
                 Next
                 CloseWait()
                 bBorrar = True
+                XML_Datos = XML_DATA.DocumentElement.SelectSingleNode(NODO) ' BorrarEstudiante reloads XML_DATA
+                XML_Datos_Dis = XML_DATA.DocumentElement.SelectSingleNode(NODO_Dis)
             End If
 
         End If
@@ -495,6 +498,8 @@ Public Class frmMantEst
         bAllSaved = True
         'Ricarico i dati originali
         LoadTotalData()
+        XML_Datos = XML_DATA.DocumentElement.SelectSingleNode(NODO)
+        XML_Datos_Dis = XML_DATA.DocumentElement.SelectSingleNode(NODO_Dis)
         LoadData()
     End Sub
 
