@@ -268,7 +268,7 @@ Public Class frmMantSexo
     End Sub
 
     Private Sub btCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancelar.Click
-        If bSaved = False Then
+        If bAllSaved = False Then
             'La propiedad bSaved a cambiado, por que la inserción no esta guardada
 
             If MessageBox.Show("¿Está seguro de que desea cancelar todos los cambios?" & vbLf & _

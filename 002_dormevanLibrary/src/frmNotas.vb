@@ -295,7 +295,7 @@ L0:
     End Sub
 
     Private Sub btCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancelar.Click
-        If bSaved = False Then
+        If bAllSaved = False Then
             If MessageBox.Show("¿Está seguro de que desea cancelar todos los cambios?" & vbLf & _
                                "Esto hará que se carguen nuevamente.", Me.Text, _
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -310,7 +310,8 @@ L0:
         bSaved = True
         bAllSaved = True
         Call LoadTotalData()
-        Call LoadData()
+        bInit = True
+        Call frmNotas_Load(Me, Nothing)
     End Sub
 
     Private Sub lvLista_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvLista.ColumnClick
