@@ -3,9 +3,10 @@ Imports System.Drawing.Drawing2D
 
 ''' <summary>
 ''' Scrolling list of child controls on a background shaded from BackColorLight at the top to
-''' BackColorDark at the bottom. Children that are not docked are stacked one under the other in
-''' the order they were added, each as wide as the list; docked children lay out as usual. With
-''' AutoScroll, a scroll bar appears when the children are taller than the list.
+''' BackColorDark at the bottom. Children that are not docked are stacked one under the other, each
+''' as wide as the list, in the order that docking to the top gives (the child added last on top);
+''' docked children lay out as usual. With AutoScroll, a scroll bar appears when the children are
+''' taller than the list.
 ''' </summary>
 Public Class dormevanXPanderList
     Inherits Panel
@@ -49,9 +50,9 @@ Public Class dormevanXPanderList
 
     Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
         MyBase.OnLayout(e)
-        ' The last child added is first in Controls, so the stack is built from the end, as docking
-        ' to the top does. Positions follow the scroll position. While the list itself is hidden
-        ' every child reads as hidden, so all of them are placed.
+        ' The stack is built from the end of Controls, as docking to the top does. Positions follow
+        ' the scroll position. While the list itself is hidden every child reads as hidden, so all
+        ' of them are placed.
         Dim intTop As Integer = AutoScrollPosition.Y
         For i As Integer = Controls.Count - 1 To 0 Step -1
             Dim ctl As Control = Controls(i)
