@@ -110,6 +110,8 @@ Public Class frmMantAOEst2
         bAllSaved = True
         bSaved = True
         Call LoadTotalData()
+        XML_Datos = XML_SCHOOL.DocumentElement.SelectSingleNode("ASIGNACIONES")
+        If txtEstudiante.Tag <> Nothing Then Call CargaAspectos(txtEstudiante.Tag)
     End Sub
 
 #End Region
@@ -222,7 +224,7 @@ Public Class frmMantAOEst2
             End If
             If Visible Then
                 paValues.Visible = True
-                paNormal.Enabled = False
+                lvLista.Enabled = False ' paValues sits inside paNormal
                 gbNormal.Enabled = False
             End If
         Else
@@ -238,6 +240,7 @@ Public Class frmMantAOEst2
             ckConc.Checked = False
             paNormal.Enabled = True
             gbNormal.Enabled = True
+            lvLista.Enabled = True
             paValues.Visible = False
         End If
     End Sub

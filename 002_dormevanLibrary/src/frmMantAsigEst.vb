@@ -218,7 +218,7 @@ Public Class frmMantAsigEst
         XML_TMP.SetAttribute("COMENTARIO", txtDetalle.Text)
         ' Choosing an aspect also adds an ASIGNACION record to the school data. GuardarAO sets bAO
         ' so that Guardar also writes SCHOOL.xml.
-        If txtAspecto.Text <> Nothing Then GuardarAO()
+        If txtAspecto.Text <> Nothing AndAlso XML_TMP.ParentNode Is Nothing Then GuardarAO() ' an edited row has its record already
         Alter(False)
         ' Item is passed ByRef. When it is Nothing (adding), AddItem creates the row; when
         ' editing, the selected row is rewritten in place. This must run before Item is cleared
@@ -346,6 +346,8 @@ Public Class frmMantAsigEst
         bAllSaved = True
         bSaved = True
         LoadTotalData()
+        XML_Datos = XML_DATA.DocumentElement.SelectSingleNode("HISTASIG")
+        XML_Asignaciones = XML_SCHOOL.DocumentElement.SelectSingleNode("ASIGNACIONES")
         LoadAsignaciones()
     End Sub
 

@@ -648,12 +648,12 @@ Public Class frmMantEst
     Private Sub btSiModificarD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSiModificarD.Click
         On Error Resume Next
         Dim Estds As XmlElement
-        Estds = XML_Datos_Dis.SelectSingleNode("*[@ID_EST='" & sIdEst & "' and @ID_DIS='" & ItemD.Tag & "' and @SALA='" & Me.cboSala.SelectedIndex.ToString.Trim & "']")
+        Estds = XML_Datos_Dis.SelectSingleNode("*[@ID_EST='" & sIdEst & "' and @ID_DIS='" & Me.txtTipDisc.Tag & "' and @SALA='" & Me.cboSala.SelectedIndex.ToString.Trim & "']")
         If Estds IsNot Nothing Then
             MessageBox.Show("El estudiante ya puede presentar esta asignación en esa sala", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        Estds = XML_Datos_Dis.SelectSingleNode("*[@ID_EST='" & sIdEst & "' and @ID_DIS='" & ItemD.Tag & "']")
+        Estds = XML_Datos_Dis.SelectSingleNode("*[@ID_EST='" & sIdEst & "' and @ID_DIS='" & Me.txtTipDisc.Tag & "']")
         If Estds Is Nothing Then
             'Aggiunge un nuovo discorso
             XML_TMP_Dis = XML_DATA.CreateElement(NODO_Hijo_Dis)
