@@ -726,7 +726,7 @@ Public Class frmSeguimiento
 			End If
 		End If
 
-		If Not Disposing Then Me.Dispose(True)
+		If Not IsDisposed Then Me.Dispose(True)
 	End Sub
 
 	Private Sub ckApli_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckApli.CheckedChanged
