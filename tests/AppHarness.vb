@@ -135,6 +135,8 @@ Public Module AppHarness
                 ' A message nobody expected: take its first button (OK or Yes) so the run goes on.
                 Dim b = AllControls(f).OfType(Of Button)().FirstOrDefault()
                 If b IsNot Nothing Then b.PerformClick()
+            Else
+                f.Close() ' any other window nobody expected is cancelled
             End If
         Next
     End Sub
