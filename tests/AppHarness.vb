@@ -27,6 +27,7 @@ Public Module AppHarness
 
     ''' <summary>Puts the shipped data files beside the program, and edits DATA.xml/SCHOOL.xml if asked.</summary>
     Public Sub ResetData(Optional ByVal extraData As String = "", Optional ByVal extraSchool As String = "")
+        Watch.Start()
         For Each f As String In Directory.GetFiles(Shipped)
             File.Copy(f, DataPath(Path.GetFileName(f)), True)
         Next

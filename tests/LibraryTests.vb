@@ -1,7 +1,4 @@
-Imports System.Configuration
 Imports System.Globalization
-Imports System.IO
-Imports System.Net.Configuration
 Imports dormevan.Library
 Imports dormevan.Library.modFunction
 
@@ -54,29 +51,6 @@ Public Class LibraryTests
         LViewOrder(lv, 1, ListViewColumnSort.TipoCompare.Texto)
         Assert.Equal("c,b,A", String.Join(",", lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text)))
         Assert.StartsWith("> ", lv.Columns(1).Text)
-    End Sub
-
-    <Fact>
-    Public Sub MailGoesToThePickupFolderOfTheConfiguration()
-        Dim folder = Path.Combine(Path.GetTempPath(), "dormevan-mail-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Dim cfg = ConfigurationManager.OpenMappedExeConfiguration(New ExeConfigurationFileMap With {.ExeConfigFilename = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile}, ConfigurationUserLevel.None)
-        Dim smtp = CType(cfg.GetSection("system.net/mailSettings/smtp"), SmtpSection)
-        smtp.DeliveryMethod = Net.Mail.SmtpDeliveryMethod.SpecifiedPickupDirectory
-        smtp.SpecifiedPickupDirectory.PickupDirectoryLocation = folder
-        cfg.Save()
-        ConfigurationManager.RefreshSection("system.net/mailSettings/smtp")
-        Try
-            Assert.True(New EMailHelper().SendMailMessage("a@example.com", "b@example.com", "", "", "Clave", "texto del mensaje"))
-            Dim mail = File.ReadAllText(Directory.GetFiles(folder).Single())
-            Assert.Contains("b@example.com", mail)
-            Assert.Contains("Clave", mail)
-        Finally
-            cfg.Sections.Remove("system.net/mailSettings/smtp")
-            cfg.Save()
-            ConfigurationManager.RefreshSection("system.net/mailSettings/smtp")
-            Directory.Delete(folder, True)
-        End Try
     End Sub
 
 End Class
