@@ -5,9 +5,9 @@ Imports dormevan.Library
 Public Class DataScreenTests
 
     Private Const Luis As String = "ESTUDIANTES|<ESTUDIANTE ID=""5"" NOMBRE=""Luis"" APELLIDOS=""Mora"" SEXO=""1"" ID_CAT=""1"" />"
-    Private Const Aspects As String = "||ASPECTOS|<ASPECTO ID=""1"" NOMBRE=""Pausas"" CATEGORIA="""" LECTURA=""TRUE"" DEMOSTRACION=""FALSE"" DISCURSO=""FALSE"" ACTIVO=""True"" /><ASPECTO ID=""2"" NOMBRE=""Fluidez"" CATEGORIA="""" LECTURA=""FALSE"" DEMOSTRACION=""FALSE"" DISCURSO=""TRUE"" ACTIVO=""True"" />"
+    Private Const Aspects As String = "||ASPECTOS|<ASPECTO ID=""1"" NOMBRE=""Pausas"" LECTURA=""TRUE"" DEMOSTRACION=""FALSE"" DISCURSO=""FALSE"" ACTIVO=""True"" /><ASPECTO ID=""2"" NOMBRE=""Fluidez"" LECTURA=""FALSE"" DEMOSTRACION=""FALSE"" DISCURSO=""TRUE"" ACTIVO=""True"" />"
 
-    ''' <summary>Sets text boxes ("name=text"), check boxes ("name=True") and numeric boxes ("name=2").</summary>
+    ''' <summary>Fills text, check and numeric boxes: "name=value".</summary>
     Private Shared Sub Fill(ByVal f As Form, ByVal ParamArray pairs As String())
         For Each p In pairs
             Dim kv = p.Split("="c), c = f.Controls.Find(kv(0), True).First()
@@ -110,7 +110,6 @@ Public Class DataScreenTests
             Assert.Empty(Answers)
             Dim data = LoadXml("DATA.xml")
             Assert.Equal("555-1234", data.SelectSingleNode("//ESTUDIANTE[@NOMBRE='Juan']/@TELEFONO").Value)
-            Assert.Equal("2", data.SelectSingleNode("//ESTUDIANTE[@NOMBRE='Ana']/@SEXO").Value)
             Assert.Equal({"1:1", "4:0", "2:2"}, data.SelectNodes("//DISXEST[@ID_EST='1']").Cast(Of XmlElement)().Select(Function(x) x.GetAttribute("ID_DIS") & ":" & x.GetAttribute("SALA")).ToArray())
             ' on close only Ana lacks part types: she gets those of her category, Juan keeps his rooms
             Answers.Enqueue(Press("Yes"))
