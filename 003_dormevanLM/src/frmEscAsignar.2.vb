@@ -194,7 +194,7 @@ Partial Public Class frmEscAsignar
         Me.Label4.ForeColor = System.Drawing.Color.Orange
         Me.Label4.Location = New System.Drawing.Point(3, 6)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(52, 17)
+        Me.Label4.Size = New System.Drawing.Size(52, 20)
         Me.Label4.TabIndex = 17
         Me.Label4.Text = "Fecha"
         '
@@ -214,7 +214,7 @@ Partial Public Class frmEscAsignar
         Me.Label14.ForeColor = System.Drawing.Color.Orange
         Me.Label14.Location = New System.Drawing.Point(3, 32)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(61, 16)
+        Me.Label14.Size = New System.Drawing.Size(61, 20)
         Me.Label14.TabIndex = 36
         Me.Label14.Text = "Sala"
         '
@@ -513,7 +513,7 @@ Partial Public Class frmEscAsignar
         Me.Label16.ForeColor = System.Drawing.Color.Orange
         Me.Label16.Location = New System.Drawing.Point(3, 13)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(52, 17)
+        Me.Label16.Size = New System.Drawing.Size(52, 20)
         Me.Label16.TabIndex = 17
         Me.Label16.Text = "Fecha"
         '
@@ -533,7 +533,7 @@ Partial Public Class frmEscAsignar
         Me.Label17.ForeColor = System.Drawing.Color.Orange
         Me.Label17.Location = New System.Drawing.Point(3, 37)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(61, 16)
+        Me.Label17.Size = New System.Drawing.Size(61, 20)
         Me.Label17.TabIndex = 36
         Me.Label17.Text = "Sala"
         '
@@ -753,7 +753,7 @@ Partial Public Class frmEscAsignar
         Me.lnkMarco.LinkColor = System.Drawing.Color.Black
         Me.lnkMarco.Location = New System.Drawing.Point(8, 122)
         Me.lnkMarco.Name = "lnkMarco"
-        Me.lnkMarco.Size = New System.Drawing.Size(56, 16)
+        Me.lnkMarco.Size = New System.Drawing.Size(56, 18)
         Me.lnkMarco.TabIndex = 4
         Me.lnkMarco.TabStop = True
         Me.lnkMarco.Text = "Marco"
@@ -766,7 +766,7 @@ Partial Public Class frmEscAsignar
         Me.lnkAspecto.LinkColor = System.Drawing.Color.Black
         Me.lnkAspecto.Location = New System.Drawing.Point(8, 89)
         Me.lnkAspecto.Name = "lnkAspecto"
-        Me.lnkAspecto.Size = New System.Drawing.Size(69, 16)
+        Me.lnkAspecto.Size = New System.Drawing.Size(69, 18)
         Me.lnkAspecto.TabIndex = 3
         Me.lnkAspecto.TabStop = True
         Me.lnkAspecto.Text = "Aspecto"
@@ -792,7 +792,7 @@ Partial Public Class frmEscAsignar
         Me.lnkAyudante.LinkColor = System.Drawing.Color.Black
         Me.lnkAyudante.Location = New System.Drawing.Point(8, 65)
         Me.lnkAyudante.Name = "lnkAyudante"
-        Me.lnkAyudante.Size = New System.Drawing.Size(71, 16)
+        Me.lnkAyudante.Size = New System.Drawing.Size(71, 18)
         Me.lnkAyudante.TabIndex = 2
         Me.lnkAyudante.TabStop = True
         Me.lnkAyudante.Text = "Ayudante"
@@ -845,7 +845,7 @@ Partial Public Class frmEscAsignar
         Me.lnkTextoAdic.LinkColor = System.Drawing.Color.Black
         Me.lnkTextoAdic.Location = New System.Drawing.Point(434, 174)
         Me.lnkTextoAdic.Name = "lnkTextoAdic"
-        Me.lnkTextoAdic.Size = New System.Drawing.Size(48, 24)
+        Me.lnkTextoAdic.Size = New System.Drawing.Size(48, 36)
         Me.lnkTextoAdic.TabIndex = 40
         Me.lnkTextoAdic.TabStop = True
         Me.lnkTextoAdic.Text = "Texto Adicional"
@@ -1014,7 +1014,7 @@ Partial Public Class frmEscAsignar
         Me.lblParte.ForeColor = System.Drawing.Color.Orange
         Me.lblParte.Location = New System.Drawing.Point(217, 13)
         Me.lblParte.Name = "lblParte"
-        Me.lblParte.Size = New System.Drawing.Size(214, 16)
+        Me.lblParte.Size = New System.Drawing.Size(214, 20)
         Me.lblParte.TabIndex = 43
         Me.lblParte.Text = "Parte #"
         '
@@ -1081,7 +1081,7 @@ Partial Public Class frmEscAsignar
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.Location = New System.Drawing.Point(8, 220)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(72, 16)
+        Me.Label1.Size = New System.Drawing.Size(72, 18)
         Me.Label1.TabIndex = 29
         Me.Label1.Text = "Mensaje"
         '
@@ -1149,7 +1149,7 @@ Partial Public Class frmEscAsignar
         Me.Label2.ForeColor = System.Drawing.Color.Orange
         Me.Label2.Location = New System.Drawing.Point(8, 13)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(72, 16)
+        Me.Label2.Size = New System.Drawing.Size(72, 20)
         Me.Label2.TabIndex = 15
         Me.Label2.Text = "Sala"
         '
@@ -1312,7 +1312,7 @@ Partial Public Class frmEscAsignar
         Me.Label8.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label8.Location = New System.Drawing.Point(244, 13)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(69, 16)
+        Me.Label8.Size = New System.Drawing.Size(69, 18)
         Me.Label8.TabIndex = 47
         Me.Label8.Text = "Tiempo"
         '
@@ -1336,7 +1336,7 @@ Partial Public Class frmEscAsignar
         Me.lnkEstado.LinkColor = System.Drawing.Color.Black
         Me.lnkEstado.Location = New System.Drawing.Point(10, 12)
         Me.lnkEstado.Name = "lnkEstado"
-        Me.lnkEstado.Size = New System.Drawing.Size(56, 16)
+        Me.lnkEstado.Size = New System.Drawing.Size(56, 18)
         Me.lnkEstado.TabIndex = 0
         Me.lnkEstado.TabStop = True
         Me.lnkEstado.Text = "Estado"
@@ -1386,7 +1386,7 @@ Partial Public Class frmEscAsignar
         Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label7.Location = New System.Drawing.Point(10, 41)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(69, 16)
+        Me.Label7.Size = New System.Drawing.Size(69, 18)
         Me.Label7.TabIndex = 31
         Me.Label7.Text = "Detalle"
         '
@@ -1396,7 +1396,7 @@ Partial Public Class frmEscAsignar
         Me.lnkSeguimiento.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lnkSeguimiento.Location = New System.Drawing.Point(268, 323)
         Me.lnkSeguimiento.Name = "lnkSeguimiento"
-        Me.lnkSeguimiento.Size = New System.Drawing.Size(190, 17)
+        Me.lnkSeguimiento.Size = New System.Drawing.Size(190, 18)
         Me.lnkSeguimiento.TabIndex = 6
         Me.lnkSeguimiento.TabStop = True
         Me.lnkSeguimiento.Text = "Seguimiento de Estudiante"
@@ -1509,7 +1509,7 @@ Partial Public Class frmEscAsignar
         Me.Label13.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.Label13.Location = New System.Drawing.Point(8, 66)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(72, 16)
+        Me.Label13.Size = New System.Drawing.Size(72, 18)
         Me.Label13.TabIndex = 12
         Me.Label13.Text = "Detalle"
         '

@@ -401,7 +401,6 @@ Partial Public Class frmEscAsignar
             ' Fills only the missing slots. With 1 existing assignment and SubItems(5) = "3", it
             ' runs for nNumber 1 and 2, which adds two assignments.
             For nNumber = nNumber To CInt(ItemP.SubItems(5).Text) - 1
-                nCount = nCount + 1
                 btAsignar_Click(Nothing, Nothing)
                 Call LoadTable()
                 ' Asks for one candidate. The first ";"-separated field of each returned entry is
@@ -435,7 +434,10 @@ Partial Public Class frmEscAsignar
                     ' save path.
                     btNextAO_Click(Nothing, Nothing)
                     btSiModificar_Click(Nothing, Nothing)
+                    nCount = nCount + 1
                     Application.DoEvents()
+                Else
+                    btNoModificar_Click(Nothing, Nothing)
                 End If
             Next
         Next

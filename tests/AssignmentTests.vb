@@ -1,0 +1,126 @@
+Imports System.Reflection
+Imports dormevan.LM
+Imports dormevan.Library
+
+''' <summary>Assigning, grading and following students (issue rows Asignaciones, Calificar, Seguimiento).</summary>
+Public Class AssignmentTests
+
+    Private Const Day As String = "09/01/2025"
+    Private Shared ReadOnly Picked As New List(Of String)
+
+    ''' <summary>Four students, a men-only part 1 and a part 2 with helper on one day (xml_data.md §7); allow lists who may give which part (student*10+part).</summary>
+    Private Shared Sub Seed(ByVal allow As Integer(), Optional ByVal assignments As String = "")
+        Dim est = Function(id As Integer, name As String, sex As Integer) String.Format("<E ID=""{0}"" NOMBRE=""{1}"" APELLIDOS=""Paz"" SEXO=""{2}"" ID_CAT=""{2}"" ID_GRUPO="""" TELEFONO="""" FECHA_ING=""05/01/2024"" DETALLE="""" ORACION=""FALSE"" />", id, name, sex)
+        Dim dis = Function(id As Integer, sex As Integer, helper As String) String.Format("<D ID=""{0}"" SIGLAS=""P{0}"" NOMBRE=""Parte{0}"" TIEMPO=""4"" MENSAJE="""" DETALLE="""" MESES=""1"" AYUDANTE=""{2}"" ASIGNACION=""TRUE"" EJERCICIOS=""TRUE"" CONCLUSION=""TRUE"" CANTIDAD=""1"" SEXO_EST=""{1}"" LECTURA=""TRUE"" DEMOSTRACION=""TRUE"" DISCURSO=""TRUE"" />", id, sex, helper)
+        Dim pro = Function(id As Integer, sex As Integer) String.Format("<P ID=""{0}"" ID_DIS=""{0}"" FECHA=""{2}"" TITULO=""Tema {0}"" FUENTE="""" ID_ESTADO="""" SEXO_EST=""{1}"" CANTIDAD=""1"" />", id, sex, Day)
+        Dim asp = Function(id As Integer, name As String) String.Format("<A ID=""{0}"" NOMBRE=""{1}"" CATEGORIA="""" LECTURA=""TRUE"" DEMOSTRACION=""TRUE"" DISCURSO=""TRUE"" IMPLICA="""" ACTIVO=""TRUE"" />", id, name)
+        ResetData("ESTUDIANTES|" & est(1, "Juan", 1) & est(2, "Ana", 2) & est(3, "Luis", 1) & est(4, "Eva", 2) &
+                  "||DISCURSOS|" & dis(1, 1, "FALSE") & dis(2, 3, "TRUE") & dis(50, 3, "FALSE") &
+                  "||DISXESTS|" & String.Join("", allow.Select(Function(i) String.Format("<X ID_EST=""{0}"" ID_DIS=""{1}"" SALA=""0"" />", i \ 10, i Mod 10))) &
+                  "||CATEGORIAS|<C ID=""1"" NOMBRE=""Hombres"" DETALLE="""" MESES=""1"" /><C ID=""2"" NOMBRE=""Mujeres"" DETALLE="""" MESES=""1"" />||ASPECTOS|" & asp(1, "Fluidez") & asp(2, "Pausas") & "||MARCOS|<M ID=""1"" NOMBRE=""Visita"" DETALLE="""" OTRO=""FALSE"" />" &
+                  "||ESTADOS|<S ID=""2"" NOMBRE=""Asignado"" ASIGNAR=""TRUE"" COLOR=""-1"" /><S ID=""3"" NOMBRE=""Cumplido"" ASIGNAR=""FALSE"" COLOR=""-1"" />" &
+                  "||HISTASIG|<H ID_EST=""1"" FECHA=""05/06/2024"" ID_DIS=""1"" ID_ASP="""" AYUDANTE=""FALSE"" SALA=""1"" ID_ESTADO=""3"" COMENTARIO=""Leyó bien"" />",
+                  "CANTICOS|<C FECHA=""" & Day & """ NUMERO=""12"" DETALLE="""" REPASO=""FALSE"" VISITA=""FALSE"" ASAMBLEA=""FALSE"" />" &
+                  "||PROGRAMAS|" & pro(1, 1) & pro(2, 3) & If(assignments = "", "", "||ASIGNACIONES|" & assignments))
+    End Sub
+
+    ''' <summary>An assignment of a part to a student on the day, in state 2 unless given.</summary>
+    Private Shared Function Asig(ByVal part As Integer, ByVal student As Integer, ByVal aspect As Integer, Optional ByVal concluded As String = "FALSE", Optional ByVal day As String = Day) As String
+        Return String.Format("<A ID=""1"" ID_PRO=""{0}"" FECHA=""{4}"" ID_EST=""{1}"" SALA=""1"" ID_ASP=""{2}"" ID_MAR="""" ID_AYU="""" ID_ESTADO=""{5}"" ASIGNACION=""TRUE"" EJERCICIOS=""{3}"" CONCLUSION=""{3}"" TIEMPO="""" MENSAJE="""" COMENTARIO="""" ENTREGADA=""FALSE"" TEXTO_AD="""" RESET=""FALSE"" COMENTARIOS=""0"" />", part, student, aspect, concluded, day, If(concluded = "TRUE", 3, 2))
+    End Function
+
+    ''' <summary>The assignment screen the main window opens (menu or navigator button), on the seeded day.</summary>
+    Private Shared Function OpenAssign(ByVal main As Form, ByVal open As Action) As frmEscAsignar
+        open()
+        Pump()
+        Dim f = Child(Of frmEscAsignar)(main)
+        Member(Of DateTimePicker)(f, "dtFecha").Value = CDate(Day)
+        Pump()
+        Return f
+    End Function
+
+    Private Shared Sub SelectRow(ByVal f As Form, ByVal list As String, ByVal index As Integer)
+        Dim lv = Member(Of ListView)(f, list)
+        lv.SelectedItems.Clear()
+        lv.Items(index).Selected = True
+        Pump(100)
+    End Sub
+
+    ''' <summary>Clicks a link label as the user does.</summary>
+    Private Shared Sub Link(ByVal f As Form, ByVal name As String)
+        Dim l = Member(Of LinkLabel)(f, name)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(l, {New LinkLabelLinkClickedEventArgs(l.Links(0))})
+        Pump(100)
+    End Sub
+
+    Private Shared Sub Click(ByVal f As Form, ByVal name As String)
+        Member(Of Button)(f, name).PerformClick()
+        Pump(100)
+    End Sub
+
+    ''' <summary>Answers a pick list (frmListado, frmListaAO): notes the rows offered in Picked, takes the one naming the text.</summary>
+    Private Shared Function Pick(ByVal text As String) As Func(Of Form, Boolean)
+        Return Function(d As Form)
+                   Dim lv = d.Controls.Find("lvValor", True).OfType(Of ListView)().FirstOrDefault()
+                   If lv Is Nothing OrElse Not d.Visible Then Return False
+                   Picked.Clear()
+                   Picked.AddRange(lv.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join(" ", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))))
+                   For Each i As ListViewItem In lv.Items
+                       i.Selected = Picked(i.Index).Contains(text)
+                   Next
+                   Return Press("Aceptar")(d)
+               End Function
+    End Function
+
+    Private Shared Function Saved(ByVal file As String, ByVal xpath As String) As XmlElement
+        Return CType(LoadXml(file).DocumentElement.SelectSingleNode(xpath), XmlElement)
+    End Function
+
+    <Fact>
+    Public Sub AssignsByHandAndAutomaticallyAndSaves()
+        Seed({11, 21, 12, 22, 42, 17, 27, 37, 47})
+        Dim main = StartMain()
+        Try
+            Dim f = OpenAssign(main, Sub() ClickMenu(main, "mnuAsgActual"))
+            ' part 2 by hand: student, helper, counsel point, setting, comment
+            SelectRow(f, "lvLista", 1)
+            Click(f, "btAsignar")
+            Answers.Enqueue(Pick("Ana")) : Link(f, "lnkEstudiante")
+            Assert.Equal(3, Picked.Count) ' those allowed part 2: Juan, Ana, Eva
+            Answers.Enqueue(Pick("Eva")) : Link(f, "lnkAyudante")
+            Answers.Enqueue(Pick("Pausas")) : Link(f, "lnkAspecto")
+            Answers.Enqueue(Pick("Visita")) : Link(f, "lnkMarco")
+            Member(Of melteLix.dormevanRichTextBoxEdit)(f, "txtComentario").FlatText = "Buen ejemplo"
+            Click(f, "btSiModificar")
+            ' part 1 by the automatic selection, then save
+            Click(f, "btAutomatic")
+            Click(f, "btGuardar")
+            Dim a2 = Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='2']")
+            Assert.Equal({"2", "4", "2", "1", "Buen ejemplo", Day, "2"}, {"ID_EST", "ID_AYU", "ID_ASP", "ID_MAR", "COMENTARIO", "FECHA", "ID_ESTADO"}.Select(Function(n) a2.GetAttribute(n)).ToArray())
+            Assert.Equal("1", Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='1']").GetAttribute("ID_EST"))
+            Assert.Contains(Seen, Function(s) s.Contains("Se han creado 1 asignaciones"))
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticSelectionSkipsStudentsNotAllowedThePartOrOfTheOtherSex()
+        ' part 1 is for men: Ana may give it but is a woman, Luis is a man but may not give it
+        Seed({21, 32, 17, 27, 37})
+        Dim main = StartMain()
+        Try
+            Dim f = OpenAssign(main, Sub() Member(Of Button)(main, "btAsignaciones").PerformClick())
+            Click(f, "btAutomatic")
+            ' only part 2 is counted, and no empty assignment is left open for part 1
+            Assert.Contains(Seen, Function(s) s.Contains("Se han creado 1 asignaciones"))
+            Assert.False(Member(Of Control)(f, "paValues").Visible)
+            Click(f, "btGuardar")
+            Assert.Null(Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='1']"))
+            Assert.Equal("3", Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='2']").GetAttribute("ID_EST"))
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+End Class
