@@ -365,12 +365,12 @@ Public Class frmBorrarMes
         Wait("Eliminando registros")
 
         ' Assignments, history and suggestions follow sPath. Students and groups below are not
-        ' filtered by sPath: every ID under ESTUDIANTES and GRUPOS is passed on in both modes.
+        ' filtered by sPath: all of them go, and only when the whole system is initialized.
         BorrarAsignaciones()
         BorrarHistoricos()
         BorrarSugerencias()
-        BorrarEstudiantes()
-        BorrarGrupos()
+        If Tipo = eType.eInicializar Then BorrarEstudiantes()
+        If Tipo = eType.eInicializar Then BorrarGrupos()
         ' This question appears while the wait window is still open.
         If MessageBox.Show("¿Desea que también se borren los datos de los programas semanales existentes (partes)?" & Chr(10) & Chr(10) & "Es recomendable no borrar estos datos." & Chr(10) & "NOTA: los datos del programa son las fuentes y títulos de las partes de cada semana.", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
             BorrarProgramas(False)

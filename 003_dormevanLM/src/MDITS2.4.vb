@@ -39,12 +39,12 @@ Partial Public Class MDITS2
             Exit Sub
 
         ' Asigna los valores correspondientes al dialogo de búsqueda de archivos
-        savefile.FilterIndex = 1
-        savefile.Filter = "Respaldos (*.bak)|*.bak"
+        openfile.FilterIndex = 1
+        openfile.Filter = "Respaldos (*.bak)|*.bak"
         If sBackUpPath <> Nothing Then
-            savefile.InitialDirectory = sBackUpPath & "\"
+            openfile.InitialDirectory = sBackUpPath & "\"
         Else
-            savefile.InitialDirectory = Application.StartupPath & "\"
+            openfile.InitialDirectory = Application.StartupPath & "\"
         End If
 
         ' Busca el archivo que se va a utilizar para recuperar los datos
@@ -132,6 +132,7 @@ Partial Public Class MDITS2
                     XML_CONFIG.Save(Application.StartupPath & "\CONFIG.xml")
                     XML_DATA.Save(Application.StartupPath & "\DATA.xml")
                     XML_SCHOOL.Save(Application.StartupPath & "\SCHOOL.xml")
+                    LoadConfig()
 
                     CloseWait()
                     MessageBox.Show("Datos del respaldo cargados satisfactoriamente.", "Respaldos", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -149,6 +150,7 @@ Partial Public Class MDITS2
 lblError:
         ' Si llega a este punto es porque no traía todos los archivos correctos, por lo que se cancela el proceso.
         CloseWait()
+        LoadConfig() : LoadTotalData()
         MessageBox.Show("El archivo elegido no cumple con la estructura esperada.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
@@ -339,7 +341,7 @@ lblError:
                     nav01_Generar.Show()
                     navigator.SetActiveBand(nav01_Generar)
                     btAsignaciones.Select()
-                    Cursor.Position = New Point(btAsignaciones.Location.X + (btAsignaciones.Width / 2), btAsignaciones.Location.Y - (btAsignaciones.Height / 2))
+                    Cursor.Position = btAsignaciones.PointToScreen(New Point(btAsignaciones.Width / 2, btAsignaciones.Height / 2))
 
             End Select
 
@@ -350,7 +352,7 @@ lblError:
 
 #Region "Ayuda"
 
-    Private Sub mnuAyudante_Click(sender As System.Object, e As System.EventArgs) Handles mnuAyudante.Click
+    Private Sub mnuAyudante_Click(sender As System.Object, e As System.EventArgs) Handles mnuAyudante.Click, mnuWizard.Click
 
         Dim frm As New frmWizard()
 

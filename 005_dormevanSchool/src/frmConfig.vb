@@ -27,6 +27,7 @@ Public Class frmConfig
         LoadData()
     End Sub
     Private Sub LoadData()
+        xmlGeneral = XML_CONFIG.DocumentElement.SelectSingleNode("GENERAL")
         LoadIcons()
         ' The handlers must be attached before LoadConfigData sets the controls, so loading is
         ' covered by the bInit guard in Texts_Changed.
@@ -199,6 +200,7 @@ Public Class frmConfig
         ' it.
         XML_CONFIG.Save(Application.StartupPath & "\CONFIG.xml")
         LoadConfig()
+        xmlGeneral = XML_CONFIG.DocumentElement.SelectSingleNode("GENERAL")
 
         bSaved = True
         MessageBox.Show("Datos guardados", Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -386,7 +388,7 @@ Public Class frmConfig
     End Sub
 
     Private Sub ckCongregacion_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckCongregacion.CheckedChanged
-        xmlGeneral.SetAttribute("CONGREGATIONINTITLE", ckCongregacion.Checked.ToString.ToUpper)
+        xmlGeneral.SetAttribute("CONGREGATIONINTILE", ckCongregacion.Checked.ToString.ToUpper)
         bCongregationInTitle = ckCongregacion.Checked
     End Sub
 
@@ -515,6 +517,7 @@ Public Class frmConfig
 
         Dim frm As New Library.frmSheets
         frm.ShowDialog()
+        xmlGeneral = XML_CONFIG.DocumentElement.SelectSingleNode("GENERAL")
     End Sub
 
     Private Sub ckNumberDate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckNumberDate.CheckedChanged
