@@ -123,4 +123,49 @@ Public Class AssignmentTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub GradesAPartAndSaves()
+        Seed({11, 17}, Asig(1, 1, 1))
+        Dim main = StartMain()
+        Try
+            ' the Calificación band of the navigator, then its button
+            Member(Of dormevan.NavigationBar.NaviBar)(main, "navigator").ActiveBand = Member(Of dormevan.NavigationBar.NaviBand)(main, "nav02_Calif")
+            Pump()
+            Dim f = OpenAssign(main, Sub() Member(Of Button)(main, "btCalificar").PerformClick())
+            Assert.Equal("Calificar Asignaciones", f.Text)
+            SelectRow(f, "lvLista", 0)
+            SelectRow(f, "lvAsignaciones", 0)
+            Click(f, "btModificar")
+            Assert.True(Member(Of Control)(f, "paCalificar").Visible)
+            Answers.Enqueue(Pick("Pausas")) : Link(f, "lnkAspecto")
+            Member(Of melteLix.dormevanTouchCheckBox)(f, "ckEjercicios").Checked = True
+            Member(Of melteLix.dormevanTouchCheckBox)(f, "ckConclusion").Checked = True
+            Click(f, "btCalificar")
+            Click(f, "btSiModificar")
+            Click(f, "btGuardar")
+            Dim a = Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='1']")
+            Assert.Equal({"2", "3", "TRUE", "TRUE", "TRUE"}, {"ID_ASP", "ID_ESTADO", "EJERCICIOS", "CONCLUSION", "ENTREGADA"}.Select(Function(n) a.GetAttribute(n)).ToArray())
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConcludedCounselPointIsNotProposedAgain()
+        ' Juan concluded "Fluidez" a week before; today's part has no counsel point yet
+        Seed({11, 17}, Asig(1, 1, 1, "TRUE", "02/01/2025") & Asig(1, 1, 0).Replace("ID_ASP=""0""", "ID_ASP="""""))
+        Dim main = StartMain()
+        Try
+            Dim f = OpenAssign(main, Sub() ClickMenu(main, "mnuAsgActual"))
+            SelectRow(f, "lvLista", 0)
+            SelectRow(f, "lvAsignaciones", 0)
+            Click(f, "btModificar")
+            Click(f, "btNextAO")
+            Assert.Equal("2", Member(Of Control)(f, "txtAspecto").Tag)
+            Assert.False(ValidaAspectoEstudiante("1", "1", False))
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
 End Class
