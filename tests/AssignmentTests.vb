@@ -168,4 +168,59 @@ Public Class AssignmentTests
         End Try
     End Sub
 
+    ''' <summary>Adds a suggestion (counsel point 2) on the follow-up screen and saves it.</summary>
+    Private Shared Sub Suggest(ByVal fs As frmSeguimiento, ByVal text As String, ByVal applied As Boolean)
+        Dim tabs = Member(Of TabControl)(fs, "TabControl1")
+        tabs.SelectedTab = tabs.TabPages.Cast(Of TabPage)().First(Function(t) t.Text = "Sugerencias")
+        Pump(100)
+        Click(fs, "btAgregar")
+        Member(Of Control)(fs, "txtDetalle").Text = text
+        Answers.Enqueue(Pick("Pausas")) : Link(fs, "lnkAspecto")
+        Member(Of CheckBox)(fs, "ckApli").Checked = applied
+        Click(fs, "btSiModificar")
+        Click(fs, "btGuardar")
+    End Sub
+
+    <Fact>
+    Public Sub FollowsAStudentAndSavesASuggestion()
+        Seed({11, 17}, Asig(1, 1, 1, "TRUE"))
+        Dim main = StartMain()
+        Try
+            Answers.Enqueue(Pick("Juan"))
+            ClickMenu(main, "mnuSeguimiento")
+            Dim fs = Child(Of frmSeguimiento)(main)
+            ' the part of today and the one in the history; counsel point 1 concluded
+            Assert.Equal("2", Member(Of Control)(fs, "txtPartes").Text)
+            Assert.Equal("1", Member(Of Control)(fs, "txtAOsCumplidos").Text)
+            Dim hist = Member(Of ListView)(fs, "lvDiscursos").Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "05/06/2024")
+            Assert.Equal("Leyó bien", hist.SubItems(14).Text) ' the Comentario column
+            Suggest(fs, "Mirar al auditorio", True)
+            Dim sug = Saved("DATA.xml", "SUGERENCIAS/*[@ID_EST='1']")
+            Assert.Equal({"Mirar al auditorio", "2", Date.Today.ToShortDateString}, {"DETALLE", "ID_ASP", "FEC_APLICADA"}.Select(Function(n) sug.GetAttribute(n)).ToArray())
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FollowUpFromTheAssignmentDatesASuggestionOnItsDay()
+        Seed({11, 17}, Asig(1, 1, 1))
+        Dim main = StartMain()
+        Try
+            Dim f = OpenAssign(main, Sub() ClickMenu(main, "mnuAsgActual"))
+            SelectRow(f, "lvLista", 0)
+            SelectRow(f, "lvAsignaciones", 0)
+            Click(f, "btModificar")
+            Click(f, "btSeguimiento")
+            Dim fs = Application.OpenForms.OfType(Of frmSeguimiento)().Single()
+            Assert.Equal("1", Member(Of Control)(fs, "txtId").Text)
+            Suggest(fs, "Pausas antes de leer", False)
+            Dim sug = Saved("DATA.xml", "SUGERENCIAS/*[@ID_EST='1']")
+            Assert.Equal({Day, ""}, {sug.GetAttribute("FECHA"), sug.GetAttribute("FEC_APLICADA")})
+            fs.Dispose()
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
 End Class

@@ -102,6 +102,7 @@ Public Class frmSeguimiento
 	End Sub
 
 	Private Sub frmSeguimiento_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+		If dFecha <> Nothing Then dtpFecha.Value = dFecha
 		bInit = False
 	End Sub
 
@@ -492,6 +493,8 @@ Public Class frmSeguimiento
 			lvItem.SubItems.Add("") 'Marco
 			If xmlElem.GetAttribute("AYUDANTE") Then
 				lvItem.SubItems.Add(LoadStudent(xmlElem.GetAttribute("ID_EST"), True))
+			Else
+				lvItem.SubItems.Add("") 'Ayudante
 			End If
 			lvItem.SubItems.Add("") 'Tiempo
 			lvItem.SubItems.Add("")
