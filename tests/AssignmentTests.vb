@@ -82,7 +82,7 @@ Public Class AssignmentTests
         Dim main = StartMain()
         Try
             Dim f = OpenAssign(main, Sub() ClickMenu(main, "mnuAsgActual"))
-            ' part 2 by hand: student, helper, counsel point, setting, comment
+            ' part 2 by hand: student, helper, counsel point, setting, message
             SelectRow(f, "lvLista", 1)
             Click(f, "btAsignar")
             Answers.Enqueue(Pick("Ana")) : Link(f, "lnkEstudiante")
@@ -90,13 +90,13 @@ Public Class AssignmentTests
             Answers.Enqueue(Pick("Eva")) : Link(f, "lnkAyudante")
             Answers.Enqueue(Pick("Pausas")) : Link(f, "lnkAspecto")
             Answers.Enqueue(Pick("Visita")) : Link(f, "lnkMarco")
-            Member(Of melteLix.dormevanRichTextBoxEdit)(f, "txtComentario").FlatText = "Buen ejemplo"
+            Member(Of Control)(f, "txtMensaje").Text = "Traer Biblia"
             Click(f, "btSiModificar")
             ' part 1 by the automatic selection, then save
             Click(f, "btAutomatic")
             Click(f, "btGuardar")
             Dim a2 = Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='2']")
-            Assert.Equal({"2", "4", "2", "1", "Buen ejemplo", Day, "2"}, {"ID_EST", "ID_AYU", "ID_ASP", "ID_MAR", "COMENTARIO", "FECHA", "ID_ESTADO"}.Select(Function(n) a2.GetAttribute(n)).ToArray())
+            Assert.Equal({"2", "4", "2", "1", "Traer Biblia", Day, "2"}, {"ID_EST", "ID_AYU", "ID_ASP", "ID_MAR", "MENSAJE", "FECHA", "ID_ESTADO"}.Select(Function(n) a2.GetAttribute(n)).ToArray())
             Assert.Equal("1", Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='1']").GetAttribute("ID_EST"))
             Assert.Contains(Seen, Function(s) s.Contains("Se han creado 1 asignaciones"))
         Finally
@@ -140,11 +140,12 @@ Public Class AssignmentTests
             Answers.Enqueue(Pick("Pausas")) : Link(f, "lnkAspecto")
             Member(Of melteLix.dormevanTouchCheckBox)(f, "ckEjercicios").Checked = True
             Member(Of melteLix.dormevanTouchCheckBox)(f, "ckConclusion").Checked = True
+            Member(Of melteLix.dormevanRichTextBoxEdit)(f, "txtComentario").FlatText = "Buen ejemplo"
             Click(f, "btCalificar")
             Click(f, "btSiModificar")
             Click(f, "btGuardar")
             Dim a = Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='1']")
-            Assert.Equal({"2", "3", "TRUE", "TRUE", "TRUE"}, {"ID_ASP", "ID_ESTADO", "EJERCICIOS", "CONCLUSION", "ENTREGADA"}.Select(Function(n) a.GetAttribute(n)).ToArray())
+            Assert.Equal({"2", "3", "TRUE", "TRUE", "TRUE", "Buen ejemplo"}, {"ID_ASP", "ID_ESTADO", "EJERCICIOS", "CONCLUSION", "ENTREGADA", "COMENTARIO"}.Select(Function(n) a.GetAttribute(n)).ToArray())
         Finally
             CloseMain(main)
         End Try
