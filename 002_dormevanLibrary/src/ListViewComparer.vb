@@ -17,8 +17,13 @@ Public Class ListViewComparer
     ' Will the sort be ascending or descending.
     Private m_SortOrder As SortOrder
 
+    ' Orders rows whose texts are equal, so that sorting again keeps the earlier order (the list's
+    ' own sort is not stable under Mono).
+    Private m_Ties As IComparer
+
     ' Sort on text or a subitem.
-    Public Sub New(ByVal column_number As Integer, ByVal sort_order As SortOrder)
+    Public Sub New(ByVal column_number As Integer, ByVal sort_order As SortOrder, Optional ByVal ties As IComparer = Nothing)
+        m_Ties = ties
         ' Save the column number.
         m_ColumnNumber = column_number
 
@@ -50,10 +55,11 @@ Public Class ListViewComparer
 
         ' Compare them.
         If m_SortOrder = SortOrder.Ascending Then
-            Return String.Compare(string_x, string_y)
+            Compare = String.Compare(string_x, string_y)
         Else
             ' Descending swaps the arguments rather than negating the result.
-            Return String.Compare(string_y, string_x)
+            Compare = String.Compare(string_y, string_x)
         End If
+        If Compare = 0 AndAlso m_Ties IsNot Nothing Then Compare = m_Ties.Compare(x, y)
     End Function 'Compare
 End Class

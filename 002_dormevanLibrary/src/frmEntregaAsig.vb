@@ -106,7 +106,7 @@ Public Class frmEntregaAsig
                     lvi.SubItems.Add(x.GetAttribute("ID"))
                     lvi.SubItems.Add(x.GetAttribute("ID_PRO"))
                     lvi.SubItems.Add(xPrograma.GetAttribute("ID_DIS"))
-                    If Not x.GetAttribute("ENTREGADA") Then
+                    If Not CBool(x.GetAttribute("ENTREGADA")) Then
                         lvi.Checked = False
                         lvi.BackColor = ColorNoEntregada
                         nTotal += 1

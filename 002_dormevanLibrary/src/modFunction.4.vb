@@ -391,7 +391,7 @@ Partial Public Module modFunction
             xmlAsig = XML_SCHOOL.DocumentElement.SelectSingleNode("ASIGNACIONES")
             ' BorrarAsignacion removes every assignment of that student on that date, not only the
             ' ones for this part.
-            For Each xmlTmp In xmlAsig.SelectNodes("*[@FECHA='" & Fecha & "' and @ID_DIS='" & xmlDis.GetAttribute("ID") & "']")
+            For Each xmlTmp In xmlAsig.SelectNodes("*[@FECHA='" & Fecha & "' and @ID_PRO='" & xmlDis.GetAttribute("ID") & "']")
                 BorrarAsignacion(Fecha, xmlTmp.GetAttribute("ID_EST"))
             Next
             xmlPro.RemoveChild(xmlDis)

@@ -168,9 +168,10 @@ Public Class frmEscImport
             MsgBox(ex.Message)
         Finally
             ' The Finally runs on every path, including the Exit Sub for an empty file box and a
-            ' declined prompt, so the dialog always closes.
+            ' declined prompt, so the dialog always closes (with ActFile, OpenUpdateData closes it
+            ' once Load has run: an MDI child closed inside its own Load fails under Mono).
             Try
-                Me.Close()
+                If ActFile = Nothing Then Me.Close()
             Catch ex As Exception
             End Try
         End Try

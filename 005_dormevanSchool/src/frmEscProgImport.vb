@@ -84,6 +84,7 @@ Public Class frmEscProgImport
         txtDetalle.Text = Nothing
 
         XML_Datos_Cant = XML_SCHOOL.DocumentElement.SelectSingleNode(NODO_Cant)
+        XML_Datos = XML_SCHOOL.DocumentElement.SelectSingleNode(NODO)
         ' Lookups use the current culture's short date format, so FECHA values must be stored in
         ' that same format to match.
         Dim XmlElem As Xml.XmlElement = XML_Datos_Cant.SelectSingleNode("*[@FECHA='" _
@@ -125,13 +126,11 @@ Public Class frmEscProgImport
             btGuardar.Enabled = False
             btCancelar.Enabled = False
 
-            ' With no CANTICO for the date there is no program to list, and XML_Datos is left as
-            ' it was.
+            ' With no CANTICO for the date there is no program to list.
             Exit Sub
 
         End If
 
-        XML_Datos = XML_SCHOOL.DocumentElement.SelectSingleNode(NODO)
         For Each XmlElem In XML_Datos.SelectNodes("*[@FECHA='" _
         & dtFecha.Value.ToShortDateString & "']")
             AddItem(XmlElem)
@@ -486,7 +485,6 @@ Public Class frmEscProgImport
 
         End If
 
-        ' Needed because LoadData leaves XML_Datos unchanged when the date had no program.
         XML_Datos = XML_SCHOOL.DocumentElement.SelectSingleNode(NODO)
 
     End Sub
@@ -822,8 +820,7 @@ Public Class frmEscProgImport
 
             OpenFileDialog1.Filter = "DORMEVAN Import Files (*.imp)|*.imp"
             OpenFileDialog1.InitialDirectory = Application.StartupPath
-            OpenFileDialog1.ShowDialog()
-            If OpenFileDialog1.FileName <> "" Then
+            If OpenFileDialog1.ShowDialog() = DialogResult.OK AndAlso OpenFileDialog1.FileName <> "" Then
                 ' With no resolver, external references in the import file are not fetched while
                 ' loading.
                 XML_IMPORT.XmlResolver = Nothing
@@ -854,15 +851,15 @@ Public Class frmEscProgImport
 
             XmlElem = XML_IMPORT.DocumentElement.SelectSingleNode(NODO)
             For Each XmlNodo In XmlElem.ChildNodes
-                ' The duplicate check uses the ID and FECHA as written in the file, before FECHA
-                ' is shifted. CType to Date parses it with the current culture.
+                ' FECHA is moved to the school day first, and the duplicate check uses the ID and
+                ' that FECHA. CType to Date parses it with the current culture.
+                XmlNodo.SetAttribute("FECHA", dormevan.Library.modFunction.NearWeekDay(CType(XmlNodo.GetAttribute("FECHA"), Date), _
+                        dSchoolDay))
                 XmlOriginal = XML_Datos.SelectSingleNode("*[@ID='" _
                     & XmlNodo.GetAttribute("ID") & "' and @FECHA='" & XmlNodo.GetAttribute("FECHA") & "' ]")
                 ' Keeps the wait window responsive during long imports.
                 Application.DoEvents()
                 If XmlOriginal Is Nothing Then
-                    XmlNodo.SetAttribute("FECHA", dormevan.Library.modFunction.NearWeekDay(CType(XmlNodo.GetAttribute("FECHA"), Date), _
-                            dSchoolDay))
                     ' Nodes from another document must be imported into XML_SCHOOL before they can
                     ' be appended.
                     XML_Datos.AppendChild(XML_SCHOOL.ImportNode(XmlNodo, True))
@@ -871,10 +868,10 @@ Public Class frmEscProgImport
 
             XmlElem = XML_IMPORT.DocumentElement.SelectSingleNode(NODO_Cant)
             For Each XmlNodo In XmlElem.ChildNodes
+                XmlNodo.SetAttribute("FECHA", dormevan.Library.modFunction.NearWeekDay(CType(XmlNodo.GetAttribute("FECHA"), Date), _
+                        dSchoolDay))
                 XmlOriginal = XML_Datos_Cant.SelectSingleNode("*[@FECHA='" & XmlNodo.GetAttribute("FECHA") & "' ]")
                 If XmlOriginal Is Nothing Then
-                    XmlNodo.SetAttribute("FECHA", dormevan.Library.modFunction.NearWeekDay(CType(XmlNodo.GetAttribute("FECHA"), Date), _
-                            dSchoolDay))
                     XML_Datos_Cant.AppendChild(XML_SCHOOL.ImportNode(XmlNodo, True))
                 End If
             Next

@@ -577,8 +577,8 @@ Public Class frmTabla
         Try
             nRow = Me.lvTabla.Items.Item(Fila)
             nRow.SubItems.Item(Columna).Text = Texto
-            ' The colour string is converted to an Integer ARGB value.
-            nRow.SubItems.Item(Columna).ForeColor = System.Drawing.Color.FromArgb(Color)
+            ' The colour string is converted to an Integer ARGB value, drawn opaque ("0", no colour, is black).
+            nRow.SubItems.Item(Columna).ForeColor = System.Drawing.Color.FromArgb(255, System.Drawing.Color.FromArgb(Color))
             ' The Tag is appended to, never replaced, so each refresh depends on AddStudents
             ' having rebuilt it from scratch.
             nRow.Tag += Fecha & ":" & ToolTip.Trim & ";"
@@ -677,7 +677,7 @@ Public Class frmTabla
             For Each xmlRow In XML_DATA.DocumentElement.SelectSingleNode("ESTADOS").ChildNodes
                 nRow = Me.lvLista.Items.Add(xmlRow.GetAttribute("NOMBRE"))
                 nRow.UseItemStyleForSubItems = False
-                sColor = IIf(xmlRow.GetAttribute("COLOR") = Nothing, "Black", xmlRow.GetAttribute("COLOR"))
+                sColor = IIf(xmlRow.GetAttribute("COLOR") = Nothing, System.Drawing.Color.Black.ToArgb, xmlRow.GetAttribute("COLOR"))
                 nRow.SubItems.Add(Nothing, nRow.ForeColor, System.Drawing.Color.FromArgb(sColor), nRow.Font)
             Next
 
@@ -717,7 +717,7 @@ Public Class frmTabla
         Else
             For Each Columna In Me.lvTabla.Columns
                 Me.lvTabla.ListViewItemSorter = New Library.ListViewComparer(Columna.Index, _
-                        SortOrder.Ascending)
+                        SortOrder.Ascending, If(Columna.Index > 0, Me.lvTabla.ListViewItemSorter, Nothing))
                 Me.lvTabla.Sort()
             Next
             ReleaseMemmory()
