@@ -80,12 +80,11 @@ Public Class frmEstadisticas
         lvItem = Me.lvDatos.Items.Add("Asignaciones Presentadas")
         lvItem.SubItems.Add(nCanAsigP.ToString)
 
-        ' Guards the division below. With no assignments, nCanAsigP is also 0, so the percentage
-        ' shows 0%.
-        If nCanAsig = 0 Then nCanAsig = 1
+        ' Guards the division below (not the count, which later lines use). With no assignments,
+        ' nCanAsigP is also 0, so the percentage shows 0%.
         ' Integer division here yields a fractional result, which is then rounded to two places.
         ' For example, 7 presented of 9 given shows 77.78%.
-        nPorAsigP = nCanAsigP * 100 / nCanAsig
+        nPorAsigP = nCanAsigP * 100 / Math.Max(nCanAsig, 1)
         nPorAsigP = Decimal.Round(nPorAsigP, 2)
         lvItem = Me.lvDatos.Items.Add("Porcentaje de Cumplimiento")
         lvItem.SubItems.Add(nPorAsigP.ToString & "%")

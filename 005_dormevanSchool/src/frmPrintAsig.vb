@@ -392,7 +392,7 @@ Public Class frmPrintAsig
 
     Private Sub btSoloSinEntregar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSoloSinEntregar.Click
         lvLista.BeginUpdate()
-        For Each Item As ListViewItem In lvLista.Items
+        For Each Item As ListViewItem In New ArrayList(lvLista.Items)
             ' Any non-empty value in the delivered column counts as delivered, so only rows
             ' without a mark remain.
             If Item.SubItems(13).Text <> "" Then

@@ -42,9 +42,8 @@ Public Class frmPrintPCalificar
         Dim dSel As String = dtFecha.Value.ToShortDateString, lvItem As ListViewItem
         Dim sFilter As String = "" 'filtro para xpath
         Dim xmlAsigna As Xml.XmlElement, xmlTitulo As Xml.XmlElement, xmlSemana As Xml.XmlElement
-        ' Rooms are numbered from 1 in combo order, so with no room selected the filter asks for
-        ' SALA 0.
-        sFilter = " and @SALA='" & (cboSala.SelectedIndex + 1).ToString & "'"
+        ' Item 0 is "Todas" (no filter); item n is room n.
+        If cboSala.SelectedIndex > 0 Then sFilter = " and @SALA='" & cboSala.SelectedIndex.ToString & "'"
 
         lvLista.BeginUpdate() : lvLista.Items.Clear()
         Try
@@ -146,13 +145,13 @@ Public Class frmPrintPCalificar
         xmlPrograma.AppendChild(xmlPrograma.CreateElement("PROGRAMA"))
         xmlPrograma.DocumentElement.SetAttribute("TITULO", "CALIFICACION DE ASIGNACIONES DE LA ESCUELA")
         xmlPrograma.DocumentElement.SetAttribute("FECHA", dtFecha.Value.ToShortDateString)
-        ' Uses the same room numbering as the filter in CargaDatos.
-        xmlPrograma.DocumentElement.SetAttribute("SALA", cboSala.SelectedIndex + 1 & "")
+        ' The room shown in the combo ("Todas" or its number) heads the sheet.
+        xmlPrograma.DocumentElement.SetAttribute("SALA", cboSala.Text)
 
         For Each lvItem In lvLista.Items
             xmlSemana = xmlPrograma.DocumentElement.SelectSingleNode("*[@FECHA='" & lvItem.Text & "']")
             If xmlSemana Is Nothing Then
-                xmlSemana = xmlPrograma.CreateElement("SEMANA") : xmlPrograma.DocumentElement.AppendChild(xmlSemana)
+                xmlSemana = xmlPrograma.CreateElement("SEMANA") : xmlPrograma.DocumentElement.AppendChild(xmlSemana) : xmlSemana.SetAttribute("FECHA", lvItem.Text)
             End If
             xmlAsigna = xmlPrograma.CreateElement("ASIGNACION")
             ' These indexes follow the order of the subitems added in CargaDatos (1 part, 2 room,

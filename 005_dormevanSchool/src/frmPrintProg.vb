@@ -230,7 +230,7 @@ Public Class frmPrintProg
             lvLista.Items.Add(ticket.Clone)
         Next
 
-        LViewOrder(Me.lvLista, 0, 2)
+        LViewOrder(Me.lvLista, 0, 2, SortOrder.Ascending)
         dtFecha.Select()
     End Sub
 
