@@ -25,7 +25,7 @@ Public Class AssignmentTests
     End Sub
 
     ''' <summary>An assignment of a part to a student on the day, in state 2 unless given.</summary>
-    Private Shared Function Asig(ByVal part As Integer, ByVal student As Integer, ByVal aspect As Integer, Optional ByVal concluded As String = "FALSE", Optional ByVal day As String = Day) As String
+    Private Shared Function Asig(ByVal part As Integer, ByVal student As Integer, ByVal aspect As String, Optional ByVal concluded As String = "FALSE", Optional ByVal day As String = Day) As String
         Return String.Format("<A ID=""1"" ID_PRO=""{0}"" FECHA=""{4}"" ID_EST=""{1}"" SALA=""1"" ID_ASP=""{2}"" ID_MAR="""" ID_AYU="""" ID_ESTADO=""{5}"" ASIGNACION=""TRUE"" EJERCICIOS=""{3}"" CONCLUSION=""{3}"" TIEMPO="""" MENSAJE="""" COMENTARIO="""" ENTREGADA=""FALSE"" TEXTO_AD="""" RESET=""FALSE"" COMENTARIOS=""0"" />", part, student, aspect, concluded, day, If(concluded = "TRUE", 3, 2))
     End Function
 
@@ -44,6 +44,13 @@ Public Class AssignmentTests
         lv.SelectedItems.Clear()
         lv.Items(index).Selected = True
         Pump(100)
+    End Sub
+
+    ''' <summary>Opens the first assignment of part 1 for editing.</summary>
+    Private Shared Sub EditFirst(ByVal f As Form)
+        SelectRow(f, "lvLista", 0)
+        SelectRow(f, "lvAsignaciones", 0)
+        Click(f, "btModificar")
     End Sub
 
     ''' <summary>Clicks a link label as the user does.</summary>
@@ -125,7 +132,7 @@ Public Class AssignmentTests
 
     <Fact>
     Public Sub GradesAPartAndSaves()
-        Seed({11, 17}, Asig(1, 1, 1))
+        Seed({11, 17}, Asig(1, 1, "1"))
         Dim main = StartMain()
         Try
             ' the Calificación band of the navigator, then its button
@@ -133,9 +140,7 @@ Public Class AssignmentTests
             Pump()
             Dim f = OpenAssign(main, Sub() Member(Of Button)(main, "btCalificar").PerformClick())
             Assert.Equal("Calificar Asignaciones", f.Text)
-            SelectRow(f, "lvLista", 0)
-            SelectRow(f, "lvAsignaciones", 0)
-            Click(f, "btModificar")
+            EditFirst(f)
             Assert.True(Member(Of Control)(f, "paCalificar").Visible)
             Answers.Enqueue(Pick("Pausas")) : Link(f, "lnkAspecto")
             Member(Of melteLix.dormevanTouchCheckBox)(f, "ckEjercicios").Checked = True
@@ -154,13 +159,11 @@ Public Class AssignmentTests
     <Fact>
     Public Sub ConcludedCounselPointIsNotProposedAgain()
         ' Juan concluded "Fluidez" a week before; today's part has no counsel point yet
-        Seed({11, 17}, Asig(1, 1, 1, "TRUE", "02/01/2025") & Asig(1, 1, 0).Replace("ID_ASP=""0""", "ID_ASP="""""))
+        Seed({11, 17}, Asig(1, 1, "1", "TRUE", "02/01/2025") & Asig(1, 1, ""))
         Dim main = StartMain()
         Try
             Dim f = OpenAssign(main, Sub() ClickMenu(main, "mnuAsgActual"))
-            SelectRow(f, "lvLista", 0)
-            SelectRow(f, "lvAsignaciones", 0)
-            Click(f, "btModificar")
+            EditFirst(f)
             Click(f, "btNextAO")
             Assert.Equal("2", Member(Of Control)(f, "txtAspecto").Tag)
             Assert.False(ValidaAspectoEstudiante("1", "1", False))
@@ -184,7 +187,7 @@ Public Class AssignmentTests
 
     <Fact>
     Public Sub FollowsAStudentAndSavesASuggestion()
-        Seed({11, 17}, Asig(1, 1, 1, "TRUE"))
+        Seed({11, 17}, Asig(1, 1, "1", "TRUE"))
         Dim main = StartMain()
         Try
             Answers.Enqueue(Pick("Juan"))
@@ -205,13 +208,11 @@ Public Class AssignmentTests
 
     <Fact>
     Public Sub FollowUpFromTheAssignmentDatesASuggestionOnItsDay()
-        Seed({11, 17}, Asig(1, 1, 1))
+        Seed({11, 17}, Asig(1, 1, "1"))
         Dim main = StartMain()
         Try
             Dim f = OpenAssign(main, Sub() ClickMenu(main, "mnuAsgActual"))
-            SelectRow(f, "lvLista", 0)
-            SelectRow(f, "lvAsignaciones", 0)
-            Click(f, "btModificar")
+            EditFirst(f)
             Click(f, "btSeguimiento")
             Dim fs = Application.OpenForms.OfType(Of frmSeguimiento)().Single()
             Assert.Equal("1", Member(Of Control)(fs, "txtId").Text)
