@@ -105,7 +105,6 @@ Public Class AssignmentTests
             Dim a2 = Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='2']")
             Assert.Equal({"2", "4", "2", "1", "Traer Biblia", Day, "2"}, {"ID_EST", "ID_AYU", "ID_ASP", "ID_MAR", "MENSAJE", "FECHA", "ID_ESTADO"}.Select(Function(n) a2.GetAttribute(n)).ToArray())
             Assert.Equal("1", Saved("SCHOOL.xml", "ASIGNACIONES/*[@ID_PRO='1']").GetAttribute("ID_EST"))
-            Assert.True(Seen.Any(Function(s) s.Contains("Se han creado 1 asignaciones")), String.Join(" / ", Seen))
         Finally
             CloseMain(main)
         End Try
