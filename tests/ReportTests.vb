@@ -42,6 +42,11 @@ Public Class ReportTests
         If months > 0 Then Ctl(Of NumericUpDown)(f, "nudMeses").Value = months
     End Sub
 
+    ''' <summary>Makes a programme part of the seed a part numbered above 10: Presentación (50), which the start installs.</summary>
+    Private Shared Sub Presentation(ByVal day As String, ByVal id As String)
+        CType(XML_SCHOOL.SelectSingleNode("//PROGRAMAS/*[@FECHA='" & day & "/03/2025' and @ID='" & id & "']"), XmlElement).SetAttribute("ID_DIS", "50")
+    End Sub
+
     ''' <summary>Clicks a button of a form, shown or not (the navigator's).</summary>
     Private Shared Sub Click(ByVal f As Control, ByVal name As String)
         Dim b = Member(Of Control)(f, name)
@@ -171,6 +176,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ProgrammeOfAMonthShowsItsWeeksInOrder()
+        Presentation("13", "2")
         Click(main, "btInforme")
         Dim f = Child(Of frmPrintProg)(main)
         Month(f)
@@ -180,6 +186,7 @@ Public Class ReportTests
         Assert.True(pages(0).IndexOf("Jueves 6 de Marzo") < pages(0).IndexOf("Jueves 13 de Marzo"), pages(0))
         Assert.Contains("PTS src Comentarios (Juan )", pages(0))
         Assert.Contains("L Lectura uno src Lectura uno Luis 1 Juan 1 D Conversación src Conversación Ana Eva 2", pages(0))
+        Assert.Contains("L Lectura dos src Lectura dos Juan 1 P Discurso breve src Discurso breve Luis 2", pages(0))
     End Sub
 
     <Fact>
@@ -198,6 +205,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub GradingSheetsAreFilteredByRoom()
+        Presentation("06", "2")
         Click(main, "btPrintCalif")
         Dim f = Child(Of frmPrintPCalificar)(main)
         Member(Of DateTimePicker)(f, "dtFecha").Value = New Date(2025, 3, 6)
@@ -208,9 +216,9 @@ Public Class ReportTests
         Assert.Equal({"1,2,1,1", "1,1,1", "2", "1,2,1,1"}, {rooms(0), rooms(1), rooms(2), rooms(0)}) ' "Todas", "1", "2"
         Answers.Enqueue(Report())
         Click(f, "btPreview")
-        ' one sheet a part: room 1's (reading, demonstration, comments) before room 2's reading
+        ' one sheet a part, in part order: room 1's (reading, comments, presentation 50) before room 2's reading
         Assert.Contains("SALA # Todas", pages(0))
-        Assert.Equal({"Luis", "Ana", "Comentarios", "Juan"}, {"Luis", "Ana", "Comentarios", "Juan"}.OrderBy(Function(w) pages(0).LastIndexOf(w)))
+        Assert.Equal({"Luis", "Comentarios", "Ana", "Juan"}, {"Luis", "Ana", "Comentarios", "Juan"}.OrderBy(Function(w) pages(0).LastIndexOf(w)))
     End Sub
 
     <Fact>

@@ -203,7 +203,7 @@ Public Class dormevanReportForRooms
         Dim I As Integer
         Try
             ' The integer indexer returns every value under a key joined by commas. Keys were
-            ' added in part order, so rows come out as parts 1 to 10.
+            ' added in part order, so rows come out in part number order.
             For I = 0 To colAssign.Count - 1
                 colHtml.Add(colAssign(I))
             Next
@@ -410,7 +410,7 @@ Public Class dormevanReportForRooms
 
             LastExam = False
             Dim nAssignRders As Integer = 1
-            ' Parts 1 to 10 in order, and within a part, rooms 1 to nSalasMaximas.
+            ' Every part number of the week in order, and within a part, rooms 1 to nSalasMaximas.
             Do
                 LastExam = False
                 bDiferentColor = True
@@ -442,7 +442,7 @@ Public Class dormevanReportForRooms
                     colAssign(nAssignRders.ToString) = colAssign(nAssignRders.ToString).Replace(",</tr>", "</tr>")
                 End If
                 nAssignRders += 1
-            Loop Until nAssignRders > 10
+            Loop Until Week.SelectSingleNode("*[@ID_DIS >= " & nAssignRders & "]") Is Nothing
             Call AddAssignments()
             ' Cleared so the next week's rows start empty.
             colAssign = New NameValueCollection

@@ -225,16 +225,16 @@ Public Class dormevanReportGrade
     End Function
 
     ''' <summary>
-    ''' Sheets come out grouped by room, then by part number 1 to 10. Assignments whose SALA or
-    ''' ID_DIS fall outside those ranges are not printed. Attributes are compared as strings, so
-    ''' "03" does not match part 3.
+    ''' Sheets come out grouped by room, then by part number from 1 to the week's highest ID_DIS.
+    ''' Assignments whose SALA or ID_DIS fall outside those ranges are not printed. Attributes are
+    ''' compared as strings, so "03" does not match part 3.
     ''' </summary>
     Private Sub AddAsig(ByVal Asig As XmlElement)
         Dim xmlAssig As XmlElement
         Try
             Dim I, J As Integer
             For I = 1 To nSalasMaximas
-                For J = 1 To 10
+                For J = 1 To Val(Asig.SelectSingleNode("*[not(@ID_DIS < ../*/@ID_DIS)]/@ID_DIS")?.Value)
                     For Each xmlAssig In Asig.SelectNodes("*[@ID_DIS='" & J.ToString & "' and @SALA='" & I.ToString & "']")
 
                         Call AddSeparator()
