@@ -86,6 +86,38 @@ Public Class SystemTests
     End Sub
 
     <Fact>
+    Public Sub ConfigurationAsksAboutTheMeetingDayOnlyOnceItChanged()
+        ResetData()
+        Dim main = StartMain()
+        Try
+            ClickMenu(main, "mnuConfiguracion")
+            Dim f = Child(Of frmConfig)(main)
+            Dim asked = Function() Seen.Where(Function(s) s.Contains("Ha cambiado el día")).Count()
+            ' a change, Cancelar, another change, Guardar: the day never changed
+            Member(Of TextBox)(f, "txtCongregacion").Text = "Central"
+            Answers.Enqueue(Press("Yes")) : Click(f, "btCancelar")
+            Member(Of TextBox)(f, "txtCongregacion").Text = "Norte"
+            Click(f, "btGuardar")
+            Assert.Equal(0, asked())
+            ' the day moved to Friday: the next save asks once, the one after does not
+            Answers.Enqueue(Function(d)
+                                If d.GetType().Name <> "frmListado" Then Return False
+                                Member(Of ListView)(d, "lvValor").Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "5").Selected = True
+                                Return Press("Aceptar")(d)
+                            End Function)
+            Dim lnk = Member(Of LinkLabel)(f, "lnkDia")
+            GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
+            Pump()
+            Answers.Enqueue(Press("No")) : Click(f, "btGuardar")
+            Click(f, "btGuardar")
+            Assert.Equal(1, asked())
+            Assert.Equal(1, Count("CONFIG.xml", "//GENERAL[@SCHOOLDAY='5' and @CONGREGATION='Norte']"))
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BackupIsWrittenAndRestoredAndAWrongFileIsRefused()
         ResetData()
         Dim main = StartMain()
@@ -210,10 +242,11 @@ Public Class SystemTests
             Assert.Contains(texts, Function(t) t.Contains("contacto@asistente.example"))
             CloseWait()
             Answers.Enqueue(Press("Yes")) : ClickMenu(main, "mnuActualizar")
-            Dim v = LoadXml("Config.xml")
+            Dim v = LoadXml("CONFIG.xml")
             Assert.Equal({"20100101", "201001"}, {v.SelectSingleNode("//VERSION/APP/@FECHA").Value, v.SelectSingleNode("//VERSION/ANUAL/@VERSION").Value})
             Assert.Equal(1, v.SelectNodes("//GENERAL").Count)
             Assert.DoesNotContain(Seen, Function(s) s.Contains("rror"))
+            Assert.DoesNotContain(config, Directory.GetFiles(Application.StartupPath))
         Finally
             CloseMain(main)
             If Directory.GetFiles(Application.StartupPath).Contains(config) Then File.Delete(config)

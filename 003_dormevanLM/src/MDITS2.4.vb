@@ -127,8 +127,7 @@ Partial Public Class MDITS2
 
                     ' Guarda la información de todos los XML cargados
                     Wait("Guardando datos del respaldo")
-                    ' LoadVersion opens this same file as Config.xml, since Windows file names
-                    ' ignore case.
+                    ' LoadVersion opens this same file.
                     XML_CONFIG.Save(Application.StartupPath & "\CONFIG.xml")
                     XML_DATA.Save(Application.StartupPath & "\DATA.xml")
                     XML_SCHOOL.Save(Application.StartupPath & "\SCHOOL.xml")
@@ -455,7 +454,7 @@ lblError:
 
             ' Load replaces the whole document, so each call rereads the file from disk and drops
             ' any unsaved changes.
-            xmlConfig.Load(Path.Combine(Application.StartupPath, "Config.xml"))
+            xmlConfig.Load(Path.Combine(Application.StartupPath, "CONFIG.xml"))
             xmlVersion = xmlConfig.DocumentElement.SelectSingleNode("VERSION")
 
             ' Si no hay versión, la instala.
@@ -495,7 +494,7 @@ lblError:
     Private Sub UpdateConfig()
 
         ' Needs LoadVersion to have set xmlVersion first. If APP or ANUAL is absent, SetAttribute
-        ' throws before the Save, so Config.xml is left as it was.
+        ' throws before the Save, so CONFIG.xml is left as it was.
         Try
 
             Dim xEle As XmlElement
@@ -509,7 +508,7 @@ lblError:
             xEle.SetAttribute("VERSION", "201001")
 
             ' Actualiza el archivo de configuración
-            xmlConfig.Save(Path.Combine(Application.StartupPath, "Config.xml"))
+            xmlConfig.Save(Path.Combine(Application.StartupPath, "CONFIG.xml"))
 
         Catch ex As Exception
 

@@ -191,8 +191,8 @@ Public Class frmConfig
                                "Es recomendable no tener ninguna otra ventana abierta" & Chr(10) & _
                                "antes de borrar y guardar estas modificaciones.", Text, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                 ActualizarDia()
-                bDayChanged = True
             End If
+            bDayChanged = False
         End If
 
         ' Every handler on this form edits XML_CONFIG in memory as soon as its control changes.
@@ -214,7 +214,7 @@ Public Class frmConfig
                 ' Answering No discards the changes: LoadConfig runs without saving XML_CONFIG
                 ' first.
                 bSaved = True
-                bDayChanged = True
+                bDayChanged = False
                 LoadConfig()
             Else
                 ' Answering Yes saves through the same path as the Save button, including the
@@ -265,7 +265,7 @@ Public Class frmConfig
             If MessageBox.Show("¿Está seguro de que desea cancelar todos los cambios?" & Chr(10) & _
                                "Esto hará que se carguen nuevamente.", Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 bSaved = True
-                bDayChanged = True
+                bDayChanged = False
                 LoadConfig()
                 LoadData()
             End If
