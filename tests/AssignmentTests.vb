@@ -79,6 +79,10 @@ Public Class AssignmentTests
                End Function
     End Function
 
+    Private Shared Function Values(ByVal file As String, ByVal xpath As String) As String()
+        Return LoadXml(file).SelectNodes(xpath).Cast(Of XmlNode)().Select(Function(n) n.Value).ToArray()
+    End Function
+
     Private Shared Function Saved(ByVal file As String, ByVal xpath As String) As XmlElement
         Return CType(LoadXml(file).DocumentElement.SelectSingleNode(xpath), XmlElement)
     End Function
@@ -171,6 +175,46 @@ Public Class AssignmentTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CounselPointConcludedOutsideTheProgrammeIsNotProposedAgain()
+        Seed({11, 17}, Asig(1, 1, ""))
+        Dim main = StartMain()
+        Try
+            ' Datos › AO fuera de Programa: Juan concluded "Fluidez"
+            ClickMenu(main, "mnuAOFuera")
+            Dim fa = Child(Of frmMantAOEst2)(main)
+            Answers.Enqueue(Pick("Juan")) : Link(fa, "lnkEstudiante")
+            SelectRow(fa, "lvLista", 0)
+            Click(fa, "btModificar")
+            Member(Of CheckBox)(fa, "ckAsig").Checked = True
+            Member(Of CheckBox)(fa, "ckConc").Checked = True
+            Click(fa, "btSiModificar")
+            Click(fa, "btGuardar")
+            Dim f = OpenAssign(main, Sub() ClickMenu(main, "mnuAsgActual"))
+            EditFirst(f)
+            Click(f, "btNextAO")
+            Assert.Equal("2", Member(Of Control)(f, "txtAspecto").Tag)
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAnAssignmentKeepsTheStudentsOtherPartOfTheDay()
+        Seed({11, 12, 17}, Asig(1, 1, "") & Asig(2, 1, ""))
+        Dim main = StartMain()
+        Try
+            Dim f = OpenAssign(main, Sub() ClickMenu(main, "mnuAsgActual"))
+            SelectRow(f, "lvLista", 1)
+            SelectRow(f, "lvAsignaciones", 0)
+            Answers.Enqueue(Press("Yes")) : Click(f, "btBorrar")
+            Click(f, "btGuardar")
+            Assert.Equal({"1"}, Values("SCHOOL.xml", "//ASIGNACIONES/*/@ID_PRO"))
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
     ''' <summary>Adds a suggestion (counsel point 2) on the follow-up screen and saves it.</summary>
     Private Shared Sub Suggest(ByVal fs As frmSeguimiento, ByVal text As String, ByVal applied As Boolean)
         Dim tabs = Member(Of TabControl)(fs, "TabControl1")
@@ -200,6 +244,20 @@ Public Class AssignmentTests
             Suggest(fs, "Mirar al auditorio", True)
             Dim sug = Saved("DATA.xml", "SUGERENCIAS/*[@ID_EST='1']")
             Assert.Equal({"Mirar al auditorio", "2", Date.Today.ToShortDateString}, {"DETALLE", "ID_ASP", "FEC_APLICADA"}.Select(Function(n) sug.GetAttribute(n)).ToArray())
+            ' a second suggestion on the same day: the row chosen is the one edited, and the one deleted
+            Suggest(fs, "Segunda", False)
+            Dim choose = Sub(detail As String)
+                             Dim lv = Member(Of ListView)(fs, "lvSugerencias")
+                             lv.SelectedItems.Clear()
+                             lv.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = detail).Selected = True
+                         End Sub
+            choose("Segunda") : Click(fs, "btModificar")
+            Member(Of Control)(fs, "txtDetalle").Text = "Segunda bis"
+            Click(fs, "btSiModificar")
+            choose("Mirar al auditorio")
+            Answers.Enqueue(Press("Yes")) : Click(fs, "btBorrar")
+            Click(fs, "btGuardar")
+            Assert.Equal({"Segunda bis"}, Values("DATA.xml", "//SUGERENCIAS/*[@ID_EST='1']/@DETALLE"))
         Finally
             CloseMain(main)
         End Try

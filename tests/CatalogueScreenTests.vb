@@ -82,18 +82,23 @@ Public Class CatalogueScreenTests
             Add(f, "txtNombre", "Ancianos")
             RowThen(f, "lvLista", "8", "btModificar")
             Fill(f, "btSiModificar", "txtNombre", "Mayores", "nudMeses", 3)
-            For Each dis In {"1", "2"}
+            Dim refused = Function() Seen.Where(Function(s) s.Contains("La categoría ya contiene este discurso")).Count()
+            For Each dis In {"1", "2", "1"}
                 RowThen(f, "lvLista", "7", "btAgregarD")
                 ClickLink(f, "lnkTipo", Pick(dis))
                 Ctl(Of Button)(f, "btSiModificarD").PerformClick()
             Next
-            ' changing the second part type into the first one is refused
-            RowThen(f, "lvDetalle", "2", "btModificarD")
-            ClickLink(f, "lnkTipo", Pick("1"))
-            Ctl(Of Button)(f, "btSiModificarD").PerformClick()
-            Pump()
-            Assert.Contains(Seen, Function(s) s.Contains("La categoría ya contiene este discurso"))
+            ' a second link to part type 1 is refused
+            Assert.Equal(1, refused())
             Ctl(Of Button)(f, "btNoModificarD").PerformClick()
+            ' changing the second part type into the first one is refused, keeping its own is not
+            For Each dis In {"1", "2"}
+                RowThen(f, "lvDetalle", "2", "btModificarD")
+                ClickLink(f, "lnkTipo", Pick(dis))
+                Ctl(Of Button)(f, "btSiModificarD").PerformClick()
+            Next
+            Pump()
+            Assert.Equal(2, refused())
             Delete(f, "1", "lvDetalle", "btBorrarD")
             Save(f)
             Assert.Equal({"1|Hombres||1", "2|Mujeres||1", "6|No activo||1", "7|Jovenes|menores|2", "8|Mayores||3"}, Rows("//CATEGORIAS/*"))

@@ -96,15 +96,16 @@ Public Class DataScreenTests
                 Click(f, "btSiModificarD")
             Next
             Assert.Contains(Seen, Function(s) s.Contains("ya puede presentar"))
-            Click(f, "btNoModificarD", "btAgregar")
+            ' after the refused part type, an edit of the student is an edit, not a new student
+            Click(f, "btNoModificarD")
+            Row(f, "1")
+            Click(f, "btModificar")
+            Fill(f, "txtTelefono=555-1234")
+            Click(f, "btSiModificar", "btAgregar")
             Fill(f, "txtNombre=Ana", "txtApellidos=Gómez")
             Link(f, "lnkSexo", "2")
             Link(f, "lnkCategoria", "2")
             Click(f, "btSiModificar", "btAsigCancel")
-            Row(f, "1")
-            Click(f, "btModificar")
-            Fill(f, "txtTelefono=555-1234")
-            Click(f, "btSiModificar")
             Answers.Enqueue(Function(h) TypeOf h Is frmHTML AndAlso Press("Cerrar")(h))
             Click(f, "btPrintList", "btGuardar")
             Assert.Empty(Answers)
@@ -126,11 +127,13 @@ Public Class DataScreenTests
 
     <Fact>
     Public Sub DeletingAStudentTakesHisRecordsAndLaterEditsAndCancelsStillSave()
-        ResetData(Luis & "||HISTASIG|<HIST ID_EST=""5"" FECHA=""03/12/2026"" ID_DIS=""1"" />", "ASIGNACIONES|<ASIGNACION ID="""" ID_EST=""5"" ID_ASP=""1"" />")
+        ResetData(Luis & "||HISTASIG|<HIST ID_EST=""5"" FECHA=""03/12/2026"" ID_DIS=""1"" />", "ASIGNACIONES|<ASIGNACION ID="""" ID_EST=""5"" ID_ASP=""13"" CONCLUSION=""TRUE"" /><ASIGNACION ID="""" ID_EST=""5"" ID_ASP=""3"" CONCLUSION=""TRUE"" />")
         Dim main = StartMain()
         Try
             ClickMenu(main, "mnuEstEstudiante")
             Dim f = Child(Of frmMantEst)(main)
+            ' his concluded counsel points, 13 then 3
+            Assert.Equal("13,3", Ctl(Of ListView)(f, "lvLista").Items(0).SubItems(12).Text)
             Fill(f, "ckIngreso=False")
             Dim add = Sub(name As String)
                           Click(f, "btAgregar")
@@ -235,7 +238,7 @@ Public Class DataScreenTests
             Click(f, "btAgregar")
             Fill(f, "txtNombre=Pausas", "ckLectura=True")
             Click(f, "btSiModificar", "btAgregar")
-            Fill(f, "txtNombre=Fluidez", "ckDiscurso=True", "ckActivo=True")
+            Fill(f, "txtNombre=Fluidez", "ckDiscurso=True")
             Link(f, "lnkCategoria", "1")
             Click(f, "btSiModificar")
             For Each asp In {"1", "2"}
@@ -244,19 +247,20 @@ Public Class DataScreenTests
                 Fill(f, "txtNombreD=Punto " & asp, "txtPagina=12", "txtDetalle=Detalle")
                 Click(f, "btSiModificarD")
             Next
-            Row(f, "1")
-            Click(f, "btModificar")
-            Fill(f, "txtImplica=Leer sin prisa")
-            Click(f, "btSiModificar")
             Row(f, "2")
+            Click(f, "btModificar")
+            Fill(f, "txtImplica=Hablar sin prisa")
+            Click(f, "btSiModificar")
+            Row(f, "1")
             Answers.Enqueue(Press("Yes"))
             Click(f, "btBorrar", "btGuardar")
             Dim data = LoadXml("DATA.xml")
-            Assert.Equal("Leer sin prisa", data.SelectSingleNode("//ASPECTO[@NOMBRE='Pausas' and @LECTURA='TRUE']/@IMPLICA").Value)
+            ' the second aspect added starts active, as the first
+            Assert.Equal({"Hablar sin prisa", "True"}, {"IMPLICA", "ACTIVO"}.Select(Function(a) data.SelectSingleNode("//ASPECTO[@NOMBRE='Fluidez' and @DISCURSO='TRUE']/@" & a).Value))
             Assert.Equal(1, data.SelectNodes("//ASPECTO").Count)
             ' the deleted aspect takes its points with it
             Assert.Equal(1, data.SelectNodes("//ASPECTO_DETALLE/*").Count)
-            Assert.Equal(1, data.SelectNodes("//ASPECTO_DETALLE/*[@ID_ASP='1' and @NOMBRE='Punto 1' and @PAGINA='12' and @DETALLE='Detalle']").Count)
+            Assert.Equal(1, data.SelectNodes("//ASPECTO_DETALLE/*[@ID_ASP='2' and @NOMBRE='Punto 2' and @PAGINA='12' and @DETALLE='Detalle']").Count)
         Finally
             CloseMain(main)
         End Try

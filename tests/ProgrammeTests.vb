@@ -91,6 +91,12 @@ Public Class ProgrammeTests
             GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
             Member(Of TextBox)(f, "txtTitulo").Text = "Extra"
             Click(f, "btSiModificar")
+            ' a new week: its song, detail and tick
+            Member(Of DateTimePicker)(f, "dtFecha").Value = New Date(2027, 2, 4)
+            Click(f, "btAddProgram")
+            Member(Of TextBox)(f, "txtCantico").Text = "34"
+            Member(Of TextBox)(f, "txtDetalle").Text = "Semana de prueba"
+            Member(Of CheckBox)(f, "ckVisita").Checked = True
             Answers.Enqueue(Press("OK"))
             Click(f, "btGuardar")
             Assert.Equal({"1:Génesis 1", "2:Visita"}, Parts("07/01/2027"))
@@ -99,6 +105,8 @@ Public Class ProgrammeTests
             Assert.Equal({"1:", "2:", "3:", "4:", "50:"}, Parts("04/03/2027"))
             Assert.Equal({"1:Génesis 3", "2:", "3:", "4:", "50:", "4:Extra"}, Parts("25/03/2027"))
             Assert.Equal(4, LoadXml("SCHOOL.xml").SelectNodes("//CANTICOS/*[contains(@FECHA,'03/2027')]").Count)
+            Dim week = CType(LoadXml("SCHOOL.xml").SelectSingleNode("//CANTICOS/*[@FECHA='04/02/2027']"), XmlElement)
+            Assert.Equal({"34", "Semana de prueba", "TRUE"}, {week.GetAttribute("NUMERO"), week.GetAttribute("DETALLE"), week.GetAttribute("VISITA")})
         Finally
             CloseMain(main)
         End Try
@@ -113,6 +121,8 @@ Public Class ProgrammeTests
             Dim f = Child(Of dormevan.School.frmEscProgImport)(main)
             Member(Of DateTimePicker)(f, "dtFecha").Value = New Date(2027, 1, 7)
             Pump()
+            ' Luis gives both parts: deleting part 2 keeps his part 1
+            CType(dormevan.Library.modFunction.XML_SCHOOL.SelectSingleNode("//ASIGNACION[@ID='2']"), XmlElement).SetAttribute("ID_EST", "1")
             Member(Of ListView)(f, "lvLista").Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "2").Selected = True
             Answers.Enqueue(Press("Yes"))
             Click(f, "btBorrar")
@@ -225,9 +235,11 @@ Public Class ProgrammeTests
             Assert.Equal("(1 No Entregadas)", Member(Of Label)(f, "lblCantidad").Text)
             Answers.Enqueue(Press("OK"))
             Click(f, "btGuardar")
-            Click(f, "btSoloSinEntregar")
-            Assert.Equal(1, lv.Items.Count)
             Assert.Equal({"FALSE", "TRUE"}, LoadXml("SCHOOL.xml").SelectNodes("//ASIGNACIONES/*").Cast(Of XmlElement)().Select(Function(a) a.GetAttribute("ENTREGADA")).ToArray())
+            ' with both ticked, "Sin entregar" keeps none
+            lv.Items(0).Checked = True : lv.Items(1).Checked = True
+            Click(f, "btSoloSinEntregar")
+            Assert.Equal(0, lv.Items.Count)
             Assert.DoesNotContain(Seen, Function(s) s.Contains("Conversion"))
         Finally
             CloseMain(main)

@@ -227,7 +227,7 @@ Public Class frmEntregaAsig
     Private Sub btSoloSinEntregar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSoloSinEntregar.Click
         Dim lvi As ListViewItem
         lvDiscursos.BeginUpdate()
-        For Each lvi In lvDiscursos.Items
+        For Each lvi In New ArrayList(lvDiscursos.Items)
             If lvi.Checked Then
                 lvDiscursos.Items.Remove(lvi)
             End If

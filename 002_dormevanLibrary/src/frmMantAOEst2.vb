@@ -282,6 +282,7 @@ Public Class frmMantAOEst2
         XML_TMP.SetAttribute("COMENTARIO", "AO agregado fuera del programa")
         XML_TMP.SetAttribute("ENTREGADA", "TRUE")
         XML_TMP.SetAttribute("TEXTO_AD", "")
+        XML_TMP.SetAttribute("RESET", "FALSE")
         ' Must stay after the column 5 update above. Change reads the selected row's column 5 to
         ' decide whether to keep the record or drop it.
         Call Change(XML_TMP)

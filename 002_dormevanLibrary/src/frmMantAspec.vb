@@ -130,10 +130,10 @@ Public Class frmMantAspec
                     Me.ckActivo.Checked = True
                 End If
             Else
-                ' In add mode only the ID is filled, and the other fields keep what the last
-                ' Alter(False) left. After the panel has been closed once, ckActivo therefore
-                ' starts unchecked.
+                ' In add mode the ID is filled and the point starts active; the other fields keep
+                ' what the last Alter(False) left.
                 Me.txtID.Text = modFunction.NewID(XML_Datos, "ID")
+                Me.ckActivo.Checked = True
             End If
             Me.paValues.Visible = True
             ' With the list and main buttons disabled, the panel is left only through

@@ -340,12 +340,10 @@ Public Class frmMantCateg
     Private Sub btSiModificarD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSiModificarD.Click
         On Error Resume Next
         Dim XML_TMP_CatTEST As System.Xml.XmlElement
-        ' The duplicate lookup runs only when ItemD is set, that is, when editing an existing row;
-        ' a new link skips it.
-        If Not ItemD Is Nothing Then
-            XML_TMP_CatTEST = XML_Datos_Cat.SelectSingleNode("*[@ID_CAT=" & sIdCat & " and @ID_DIS=" & Me.txtTipDisc.Tag & "]")
-        End If
-        If Not XML_TMP_CatTEST Is Nothing Then
+        ' The duplicate lookup runs for new and edited links; an edited link may keep its own
+        ' part type.
+        XML_TMP_CatTEST = XML_Datos_Cat.SelectSingleNode("*[@ID_CAT=" & sIdCat & " and @ID_DIS=" & Me.txtTipDisc.Tag & "]")
+        If Not XML_TMP_CatTEST Is Nothing AndAlso Not XML_TMP_CatTEST Is XML_TMP_Cat Then
             MessageBox.Show("La categoría ya contiene este discurso", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If

@@ -252,6 +252,7 @@ Public Class frmMantEst
             If Item IsNot Nothing Then
                 'Trovo il nodo relativo al ID_EST
                 XML_TMP = XML_Datos.SelectSingleNode("*[@ID=" & Item.Text & "]")
+                bNuevo = False
                 Alter(True)
             End If
         End If
@@ -566,6 +567,7 @@ Public Class frmMantEst
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
         XML_TMP = Nothing
         Item = Nothing
+        bNuevo = False
         'Nasconde il value e mostra la lista
         Alter(False)
         If bAllSaved Then bSaved = True
@@ -683,6 +685,7 @@ Public Class frmMantEst
     Private Sub btNoModificarD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificarD.Click
         XML_TMP_Dis = Nothing
         ItemD = Nothing
+        bNuevo = False
         'Nasconde il value e mostra la lista
         AlterD(False)
         If bAllSaved Then bSaved = True

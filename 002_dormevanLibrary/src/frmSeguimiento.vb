@@ -303,6 +303,7 @@ Public Class frmSeguimiento
 
 		For Each xmlElem In xml_Sugerencias.SelectNodes("*[@ID_EST='" & IDEstudiante & "']")
 			lvItem = lvSugerencias.Items.Add(xmlElem.GetAttribute("FECHA"))
+			lvItem.Tag = xmlElem
 			lvItem.SubItems.Add(xmlElem.GetAttribute("DETALLE"))
 			lvItem.SubItems.Add(LoadAspect(xmlElem.GetAttribute("ID_ASP"), True))
 			lvItem.SubItems.Add(xmlElem.GetAttribute("FEC_APLICADA"))
@@ -548,12 +549,9 @@ Public Class frmSeguimiento
 		If lvSugerencias.SelectedItems.Count > 0 Then
 			Item = lvSugerencias.SelectedItems(0)
 			If Item Is Nothing = False Then
-				' A suggestion is found by student ID plus FECHA. Two suggestions for the same
-				' student on the same date cannot be told apart, and the first in document order
-				' is the one edited. FECHA is stored with ToShortDateString, so the match depends
-				' on the current culture's short date format.
-				XML_TMP = xml_Sugerencias.SelectSingleNode("*[@ID_EST=" & txtEstudiante.Tag & " and @FECHA='" & _
-				 Item.Text & "']")
+				' The row's Tag holds its suggestion, so two suggestions for the same student on
+				' the same date are told apart.
+				XML_TMP = Item.Tag
 				Alter()
 			End If
 		End If
@@ -635,6 +633,7 @@ Public Class frmSeguimiento
 	Private Sub AddItem(ByVal xmlNodo As System.Xml.XmlElement, Optional ByRef Item As System.Windows.Forms.ListViewItem = Nothing)
 		If Item Is Nothing Then
 			Item = lvSugerencias.Items.Add(xmlNodo.GetAttribute("FECHA"))
+			Item.Tag = xmlNodo
 			Item.SubItems.Add(xmlNodo.GetAttribute("DETALLE"))
 			Item.SubItems.Add(LoadAspect(xmlNodo.GetAttribute("ID_ASP"), True))
 			Item.SubItems.Add(xmlNodo.GetAttribute("FEC_APLICADA"))
@@ -671,10 +670,9 @@ Public Class frmSeguimiento
 				If MessageBox.Show("¿Desea eliminar el registro actual?", Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
 					 DialogResult.Yes Then
 
-					' Same ID_EST and FECHA lookup as in btModificar_Click. The removal is in
+					' The row's own suggestion, as in btModificar_Click. The removal is in
 					' memory only; DATA.xml changes when btGuardar_Click runs.
-					xml_Sugerencias.RemoveChild(xml_Sugerencias.SelectSingleNode("*[@ID_EST=" & txtEstudiante.Tag & " and @FECHA='" & _
-					 Item.Text & "']"))
+					xml_Sugerencias.RemoveChild(Item.Tag)
 					lvSugerencias.Items.Remove(Item)
 					lvSugerencias.Refresh()
 

@@ -532,7 +532,7 @@ Partial Public Module modFunction
             Else
                 ' Keeps each aspect once, in order of first appearance: ID_ASP 3, 5, 3 gives
                 ' "3,5". Returns "" when there are none. RESET is not considered.
-                If InStr(sTmp, xmlNode.Attributes("ID_ASP").Value & ",", CompareMethod.Binary) = 0 Then
+                If InStr("," & sTmp, "," & xmlNode.Attributes("ID_ASP").Value & ",", CompareMethod.Binary) = 0 Then
                     sTmp = sTmp & xmlNode.Attributes("ID_ASP").Value & ","
                 End If
             End If

@@ -389,10 +389,9 @@ Partial Public Module modFunction
         ' The ID is quoted here, so it must match the stored text exactly.
         For Each xmlDis In xmlPro.SelectNodes("*[@FECHA='" & Fecha & "' and @ID='" & Id & "']")
             xmlAsig = XML_SCHOOL.DocumentElement.SelectSingleNode("ASIGNACIONES")
-            ' BorrarAsignacion removes every assignment of that student on that date, not only the
-            ' ones for this part.
+            ' Only the assignments of this part are removed.
             For Each xmlTmp In xmlAsig.SelectNodes("*[@FECHA='" & Fecha & "' and @ID_PRO='" & xmlDis.GetAttribute("ID") & "']")
-                BorrarAsignacion(Fecha, xmlTmp.GetAttribute("ID_EST"))
+                xmlAsig.RemoveChild(xmlTmp)
             Next
             xmlPro.RemoveChild(xmlDis)
         Next

@@ -177,7 +177,7 @@ Partial Public Class frmEscAsignar
         End If
     End Sub
     ''' <summary>
-    ''' Same add-or-update pattern for assignments. Tag keeps the student ID for deletion, and
+    ''' Same add-or-update pattern for assignments. Tag keeps the student ID, and
     ''' columns 13 and 14 keep the raw aspect and setting IDs next to their display text.
     ''' </summary>
     Private Sub AddItemA(ByVal xmlNodo As XmlElement, Optional ByRef Item As ListViewItem = Nothing)
@@ -456,10 +456,10 @@ Partial Public Class frmEscAsignar
             If Item IsNot Nothing Then
                 Select Case MessageBox.Show("¿Desea eliminar el registro actual?" & vbLf & "Al hacerlo se borrará el registro de los históricos del estudiante.", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     Case DialogResult.Yes
-                        ' The record is deleted by date and student ID, which are taken from the
-                        ' row's Tag, and not by the assignment ID. Both flags are cleared so that
-                        ' closing the form sees unsaved changes.
-                        BorrarAsignacion(dtFecha.Value.ToShortDateString, Item.Tag)
+                        ' Only the row's record is deleted, found by its ID, part and date as in
+                        ' btModificar_Click. Both flags are cleared so that closing the form sees
+                        ' unsaved changes.
+                        XML_Datos.RemoveChild(XML_Datos.SelectSingleNode("*[@ID='" & Item.Text & "' and @ID_PRO='" & sIdPro & "' and @FECHA='" & dtFecha.Value.ToShortDateString & "']"))
                         lvAsignaciones.Items.Remove(Item)
                         lvAsignaciones.Refresh()
 

@@ -127,6 +127,7 @@ Public Class frmEscProgImport
             btCancelar.Enabled = False
 
             ' With no CANTICO for the date there is no program to list.
+            bInit = False
             Exit Sub
 
         End If
