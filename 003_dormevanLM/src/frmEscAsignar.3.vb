@@ -177,7 +177,7 @@ Partial Public Class frmEscAsignar
         End If
     End Sub
     ''' <summary>
-    ''' Same add-or-update pattern for assignments. Tag keeps the student ID, and
+    ''' Same add-or-update pattern for assignments. Tag keeps the assignment node for deletion, and
     ''' columns 13 and 14 keep the raw aspect and setting IDs next to their display text.
     ''' </summary>
     Private Sub AddItemA(ByVal xmlNodo As XmlElement, Optional ByRef Item As ListViewItem = Nothing)
@@ -187,7 +187,7 @@ Partial Public Class frmEscAsignar
         If Item Is Nothing Then 'Si está añadiendo
             Item = lvAsignaciones.Items.Add(xmlNodo.GetAttribute("ID"))
 
-            Item.Tag = xmlNodo.GetAttribute("ID_EST")
+            Item.Tag = xmlNodo
             Item.SubItems.Add(LoadStudent(xmlNodo.GetAttribute("ID_EST"), True))
             Item.SubItems.Add(xmlNodo.GetAttribute("SALA"))
             Item.SubItems.Add(LoadAspect(xmlNodo.GetAttribute("ID_ASP"), True))
@@ -207,7 +207,7 @@ Partial Public Class frmEscAsignar
         Else
             Item.Text = xmlNodo.GetAttribute("ID")
 
-            Item.Tag = xmlNodo.GetAttribute("ID_EST")
+            Item.Tag = xmlNodo
             Item.SubItems(1).Text = LoadStudent(xmlNodo.GetAttribute("ID_EST"), True)
             Item.SubItems(2).Text = xmlNodo.GetAttribute("SALA")
             Item.SubItems(3).Text = LoadAspect(xmlNodo.GetAttribute("ID_ASP"), False)
@@ -456,10 +456,9 @@ Partial Public Class frmEscAsignar
             If Item IsNot Nothing Then
                 Select Case MessageBox.Show("¿Desea eliminar el registro actual?" & vbLf & "Al hacerlo se borrará el registro de los históricos del estudiante.", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     Case DialogResult.Yes
-                        ' Only the row's record is deleted, found by its ID, part and date as in
-                        ' btModificar_Click. Both flags are cleared so that closing the form sees
-                        ' unsaved changes.
-                        XML_Datos.RemoveChild(XML_Datos.SelectSingleNode("*[@ID='" & Item.Text & "' and @ID_PRO='" & sIdPro & "' and @FECHA='" & dtFecha.Value.ToShortDateString & "']"))
+                        ' Only the row's own record, kept in its Tag, is deleted. Both flags are
+                        ' cleared so that closing the form sees unsaved changes.
+                        XML_Datos.RemoveChild(Item.Tag)
                         lvAsignaciones.Items.Remove(Item)
                         lvAsignaciones.Refresh()
 
