@@ -16,9 +16,9 @@ Public Class CUtility
         Dim r, g, b As Byte
         r = 255 : g = 255 : b = 255
 
-        If c.R + d <= 255 Then r = c.R + d
-        If c.G + d <= 255 Then g = c.G + d
-        If c.B + d <= 255 Then b = c.B + d
+        If CInt(c.R) + d <= 255 Then r = CByte(CInt(c.R) + d)
+        If CInt(c.G) + d <= 255 Then g = CByte(CInt(c.G) + d)
+        If CInt(c.B) + d <= 255 Then b = CByte(CInt(c.B) + d)
 
         getLightColor = System.Drawing.Color.FromArgb(r, g, b)
     End Function
@@ -44,6 +44,8 @@ Public Class CUtility
             g.DrawArc(pLight, tmpcircle, -45, 180)
             g.DrawArc(pDark, tmpcircle, 135, 180)
         Next
+        pDark.Dispose()
+        pLight.Dispose()
     End Sub
 
 End Class
