@@ -177,10 +177,11 @@ Imports System.Runtime.InteropServices
     ''' </summary>
     Public Function ShowColorPic(ByVal color As Color) As Color
         startColor = color
-        Dim c As New ColorPickerForm
-        If c.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Return selectedColor
-        End If
+        Using c As New ColorPickerForm
+            If c.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Return selectedColor
+            End If
+        End Using
         Return startColor
     End Function
 
