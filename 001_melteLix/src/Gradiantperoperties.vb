@@ -111,7 +111,7 @@ Friend Class GradiantPropertiesConverter
             Dim c As New Color
             If destinationType Is GetType(String) Then
                 ' The colors are written with ToHtml, so only named colors keep their alpha.
-                Return String.Format("{0},{1},{2}", ColorTranslator.ToHtml(value.startcolor), ColorTranslator.ToHtml(value.endcolor), value.gradiantstyle)
+                Return String.Format("{0},{1},{2}", ColorTranslator.ToHtml(value.startcolor), ColorTranslator.ToHtml(value.endcolor), CInt(value.gradiantstyle))
             End If
         End If
         ' Other destination types are handled by the base converter.
