@@ -28,13 +28,19 @@ Public Class dormevanRibbonMenu
         With re.Size
             ' Skips drawing when the menu is too small to fit the corners.
             If .Width > 5 And re.Size.Height > 5 Then
+                pa.Dispose()
                 pa = New GraphicsPath
                 DrawArc(re, pa)
-                g.FillPath(New SolidBrush(Color.FromArgb(250, 250, 250)), pa)
+                Using br As New SolidBrush(Color.FromArgb(250, 250, 250))
+                    g.FillPath(br, pa)
+                End Using
                 Dim mr As New Rectangle(1, 1, 24, Me.Height - 3)
-                g.DrawPath(New Pen(Color.FromArgb(134, 134, 134)), pa)
+                Using pn As New Pen(Color.FromArgb(134, 134, 134))
+                    g.DrawPath(pn, pa)
+                End Using
             End If
         End With
+        pa.Dispose()
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
     End Sub
@@ -91,10 +97,14 @@ Public Class RibbonMenuShadow
         ' resizes.
         Region = New System.Drawing.Region(pa)
         Dim rEr As New Rectangle(10, 10, 110, 110)
+        pa.Dispose()
         pa = New GraphicsPath
         DrawArc(rEr, pa)
-        g.FillPath(New SolidBrush(Color.FromArgb(10, 10, 10, 10)), pa)
+        Using br As New SolidBrush(Color.FromArgb(10, 10, 10, 10))
+            g.FillPath(br, pa)
+        End Using
         g.DrawPath(Pens.Red, pa)
+        pa.Dispose()
     End Sub
     Sub DrawArc(ByVal re As Rectangle, ByVal pa As GraphicsPath)
         Dim w1 As Integer = _radius
