@@ -160,8 +160,8 @@ Friend Class ShadowPropertiesConverter
        ByVal culture As System.Globalization.CultureInfo, _
        ByVal value As Object, _
        ByVal destinationType As Type) As Object
-        ' Any failure here, including a value that is not ShadowProperties, is swallowed and ends
-        ' in the ArgumentException thrown below.
+        ' Any failure here, including a value that is not ShadowProperties, ends in an
+        ' ArgumentException that carries the original exception as its inner exception.
         Try
             ' Convert to ShadowPRoperties instance
             Dim shadow As ShadowProperties = DirectCast(value, ShadowProperties)
@@ -199,7 +199,8 @@ Friend Class ShadowPropertiesConverter
             ' Destinations other than InstanceDescriptor and String are left to the base
             ' converter.
             Return MyBase.ConvertTo(context, culture, value, destinationType)
-        Catch
+        Catch ex As Exception
+            Throw New System.ArgumentException(ex.Message, ex)
         End Try
 
         ' Throw an exception if we get this far
