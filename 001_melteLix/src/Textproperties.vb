@@ -129,9 +129,9 @@ Public Class TextPropertiesConverter
                 v = v.Trim()
                 ' Check to see if the string is empty
                 If v.Length Then
-                    ' Each comma starts a new field, so the four fields line up only when the text
-                    ' and font parts contain no comma. Fewer than four fields fails indexing and
-                    ' is reported as invalid.
+                    ' Each comma starts a new field. Surplus fields are taken to belong to the font
+                    ' part and are joined back into it, so the text part must contain no comma.
+                    ' Fewer than four fields fails indexing and is reported as invalid.
                     If (culture Is Nothing) Then
                         culture = System.Globalization.CultureInfo.CurrentCulture
                     End If
@@ -139,6 +139,10 @@ Public Class TextPropertiesConverter
                     ' Split the string 
                     ' Split the cell value into it's sub-values without removing empty values 
                     Dim Values() As String = v.Split(CType(",", Char))
+                    If Values.Length > 4 Then
+                        Values = New String() {Values(0), String.Join(",", Values, 1, Values.Length - 3), _
+                            Values(Values.Length - 2), Values(Values.Length - 1)}
+                    End If
                     ' Extract the sub-values 
                     ' - The first sub-value is the text which may be 
                     '   an empty string 
@@ -234,9 +238,9 @@ mytext.TextAlignment}
             End If
             ' Return the Base 
             Return MyBase.ConvertTo(context, culture, value, destinationType)
-        Catch
+        Catch ex As Exception
+            Throw New System.ArgumentException(ex.Message, ex)
         End Try
-        ' Reached when any step above throws. The original exception's details are not passed on.
         Throw New System.ArgumentException()
     End Function
 End Class
