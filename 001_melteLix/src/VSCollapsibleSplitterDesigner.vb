@@ -12,6 +12,7 @@ Public Class vsCollapsibleSplitterDesigner
     ''' properties from the Properties window.
     ''' </summary>
     Protected Overrides Sub PreFilterProperties(ByVal properties As System.Collections.IDictionary)
+        MyBase.PreFilterProperties(properties)
         properties.Remove("IsCollapsed")
         properties.Remove("BorderStyle")
         properties.Remove("Size")
