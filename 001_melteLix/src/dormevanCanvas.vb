@@ -179,32 +179,47 @@ Public Class dormevanCanvas
         If _DrawControlLines Then
             gr.DrawLine(control_pen, pt0.X, pt0.Y, pt1.X, pt1.Y)
             gr.DrawLine(control_pen, pt2.X, pt2.Y, pt3.X, pt3.Y)
-            control_pen.Dispose()
         End If
+        control_pen.Dispose()
 
         ' Draw the control points pt1 and pt2.
         If _DrawControlPoints Then
             control_brush.Color = _ControlPointFillColor
             ' Squares are 6 by 6, centred on the point.
-            gr.FillRectangle(control_brush.Brush, pt1.X - 3, pt1.Y - 3, 6, 6)
-            control_brush.Color = _PointBorderColor
+            Using fill As Brush = control_brush.Brush
+                gr.FillRectangle(fill, pt1.X - 3, pt1.Y - 3, 6, 6)
+            End Using
+            control_brush.Color = _ControlPointBorderColor
             gr.DrawRectangle(control_brush, pt1.X - 3, pt1.Y - 3, 6, 6)
 
             control_brush.Color = _ControlPointFillColor
-            gr.FillRectangle(control_brush.Brush, pt2.X - 3, pt2.Y - 3, 6, 6)
-            control_brush.Color = _PointBorderColor
+            Using fill As Brush = control_brush.Brush
+                gr.FillRectangle(fill, pt2.X - 3, pt2.Y - 3, 6, 6)
+            End Using
+            control_brush.Color = _ControlPointBorderColor
             gr.DrawRectangle(control_brush, pt2.X - 3, pt2.Y - 3, 6, 6)
         End If
 
         ' Draw the point pt3.
         If _DrawPoints Then
             ' Only the end point of each segment is drawn, so a point shared by two segments is
-            ' drawn once.
+            ' drawn once. The start point of the curve is also drawn on the first segment.
+            If pt0 = m_Pts(0) Then
+                control_brush.Color = _PointFillColor
+                Using fill As Brush = control_brush.Brush
+                    gr.FillRectangle(fill, pt0.X - 3, pt0.Y - 3, 6, 6)
+                End Using
+                control_brush.Color = _PointBorderColor
+                gr.DrawRectangle(control_brush, pt0.X - 3, pt0.Y - 3, 6, 6)
+            End If
             control_brush.Color = _PointFillColor
-            gr.FillRectangle(control_brush.Brush, pt3.X - 3, pt3.Y - 3, 6, 6)
+            Using fill As Brush = control_brush.Brush
+                gr.FillRectangle(fill, pt3.X - 3, pt3.Y - 3, 6, 6)
+            End Using
             control_brush.Color = _PointBorderColor
             gr.DrawRectangle(control_brush, pt3.X - 3, pt3.Y - 3, 6, 6)
         End If
+        control_brush.Dispose()
 
         ' Draw the curve.
         If _DrawLines Then
@@ -232,6 +247,7 @@ Public Class dormevanCanvas
             gr.DrawLine(draw_pen, x1, y1, x2, y2)
             t += dt
         Loop
+        draw_pen.Dispose()
     End Sub
 
     Private Sub picCanvas_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
