@@ -17,6 +17,7 @@ Public Class dormevanCheckBox
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
         ' Repaints so the border can switch to the highlight color, then raises this class's own
         ' MouseEnter event with this control as sender.
+        MyBase.OnMouseEnter(e)
         If mblnHighlight Then Invalidate()
         RaiseEvent MouseEnter(Me, e)
     End Sub
@@ -124,8 +125,8 @@ Public Class dormevanCheckBox
 
     <EditorBrowsable(EditorBrowsableState.Never)> _
     Public Function ShouldSerializeHighlightColor() As Boolean
-        ' The designer writes the color out only when it differs from RoyalBlue.
-        Return Not mclrHighlight.Equals(Color.RoyalBlue)
+        ' The designer writes the color out only when it differs from the system highlight color.
+        Return Not mclrHighlight.Equals(System.Drawing.SystemColors.Highlight)
     End Function
 
     <Category("Appearance"), Description("The color of the control's border.")> _
