@@ -211,6 +211,7 @@ Public Class dormevanComboAnoMes
 
     Private Sub cboAnoMes_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
         ' The list closes whenever focus leaves the control.
+        bShow = False
         ViewControl(False)
     End Sub
 
@@ -234,9 +235,11 @@ Public Class dormevanComboAnoMes
                     Funciones.NumberSTR(Mes, 2)
             lblValue.Text = Ano.ToString & " - " & _
                             Funciones.MonthName(Mes, True)
-            bShow = True
+            bShow = False
             ViewControl(False)
-            RaiseEvent ValueChanged(sender, Value)
+            If _bChangeText Then
+                RaiseEvent ValueChanged(sender, Value)
+            End If
         End If
     End Sub
 
@@ -338,7 +341,9 @@ Public Class dormevanComboAnoMes
         Me.Value = Ano.ToString & Funciones.NumberSTR(Me.Mes, 2)
         Me.lblValue.Text = Ano.ToString & " - " & Funciones.MonthName(Mes, True)
         ' The sender is Nothing here, while a list click passes the ListView as sender.
-        RaiseEvent ValueChanged(Nothing, Me.Value)
+        If _bChangeText Then
+            RaiseEvent ValueChanged(Nothing, Me.Value)
+        End If
     End Sub
 
     Private Sub lblValue_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblValue.DoubleClick
