@@ -118,6 +118,7 @@ Public Class dormevanComboList
         If frmFrm.SelectedItem <> Nothing Then
             cboList.Text = frmFrm.SelectedItem
         End If
+        frmFrm.Dispose()
     End Sub
     Private Sub OpenSimpleForm()
         Dim frmFrm As New frmListadoSimple
@@ -134,6 +135,7 @@ Public Class dormevanComboList
         If frmFrm.SelectedItem <> Nothing Then
             cboList.Text = frmFrm.SelectedItem
         End If
+        frmFrm.Dispose()
     End Sub
 
     ''' <summary>
