@@ -66,8 +66,8 @@ Public Class dormevanConnectQualityView
         ' The flags come back by reference; the second argument is reserved and passed as 0.
         result = InternetGetConnectedState(Checklong, 0)
 
-        ' Every flag branch applies the same upward step, so the branch order does not change the
-        ' outcome. If none of the listed flags is set, the state stays as it was.
+        ' Every connected-flag branch applies the same upward step; the offline branch, reached only
+        ' when no other flag is set, steps down. If none of the listed flags is set, the state stays as it was.
         If result Then
             'Check if using LAN
             If (Checklong And InetConnState.lan) Then
@@ -149,17 +149,17 @@ Public Class dormevanConnectQualityView
             ElseIf (Checklong And InetConnState.offline) Then
                 Select Case ConnectionQualityString
                     Case "Good"
-                        lblConnectStatus.ForeColor = Color.Green
-                        lblConnectStatus.Text = _Text & " Good"
-                        ConnectionQualityString = "Good"
-                    Case "Intermittent"
-                        lblConnectStatus.ForeColor = Color.Green
-                        lblConnectStatus.Text = _Text & " Good"
-                        ConnectionQualityString = "Good"
-                    Case "Off"
                         lblConnectStatus.ForeColor = Color.DarkOrange
                         lblConnectStatus.Text = _Text & " Intermittent"
                         ConnectionQualityString = "Intermittent"
+                    Case "Intermittent"
+                        lblConnectStatus.ForeColor = Color.Red
+                        lblConnectStatus.Text = _Text & " Off"
+                        ConnectionQualityString = "Off"
+                    Case "Off"
+                        lblConnectStatus.ForeColor = Color.Red
+                        lblConnectStatus.Text = _Text & " Off"
+                        ConnectionQualityString = "Off"
                 End Select
             End If
         Else
@@ -179,5 +179,6 @@ Public Class dormevanConnectQualityView
                     ConnectionQualityString = "Off"
             End Select
         End If
+        Return result AndAlso (Checklong And (InetConnState.lan Or InetConnState.modem Or InetConnState.configured Or InetConnState.proxy Or InetConnState.ras)) <> 0
     End Function
 End Class
