@@ -171,6 +171,9 @@ Public Sub AlternateRowColors(ByRef lView As ListView, Optional ByVal bIsDifSubI
                     If iRow + 1 < lView.Items.Count Then
                         lView.Items(iRow + 1).SubItems(iCol).BackColor = Drawing.SystemColors.Window
                     End If
+                    If iRow = 1 Then
+                        lView.Items(0).SubItems(iCol).BackColor = Drawing.SystemColors.Window
+                    End If
                 Catch ex As Exception
 
                 End Try
