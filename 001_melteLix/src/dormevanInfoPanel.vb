@@ -157,8 +157,10 @@ Public Class dormevanInfoPanel
     End Property
     <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never), System.ComponentModel.Browsable(False)> Public Shadows Property BackColor() As Color
         Get
+            Return MyBase.BackColor
         End Get
         Set(ByVal Value As Color)
+            MyBase.BackColor = Value
         End Set
     End Property
 #End Region
