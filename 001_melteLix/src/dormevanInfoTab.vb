@@ -31,8 +31,9 @@ Public Class dormevanInfoTab
         cBackColor = paBody.BackColor
         cHeaderColor = paTop.BackColor
 
-        Title = lblTitle.Text
-        Text = lblText.Text
+        Title = sTitle
+        Text = sText
+        IconDisplay = Icon
     End Sub
 
     ''' <summary>
