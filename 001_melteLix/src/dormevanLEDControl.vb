@@ -309,9 +309,9 @@ Public Class dormevanLEDControl
                 ' Multiplying before the integer division keeps the quarter points exact: 3 * 32 =
                 ' 96, and 96 \ 4 = 24.
                 g.DrawRectangle(p2, Width \ 2 - 1, (3 * Height \ 4) - 2, 2, 2)
-                p2 = Nothing
+                p2.Dispose()
         End Select
-        p = Nothing
+        p.Dispose()
 
 
     End Sub
