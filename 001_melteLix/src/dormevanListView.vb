@@ -28,25 +28,28 @@ Public Class dormevanListView
     Public Event SubItemMouseMove(ByVal sender As Object, ByVal SubItem As ListViewItem.ListViewSubItem)
 
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
+        MyBase.OnMouseEnter(e)
         OnFocus(e)
     End Sub
 
     Protected Overrides Sub OnMouseLeave(ByVal e As System.EventArgs)
+        MyBase.OnMouseLeave(e)
         OnFocus(e)
     End Sub
 
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
+        MyBase.OnLostFocus(e)
         OnFocus(e)
     End Sub
 
     Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
+        MyBase.OnGotFocus(e)
         OnFocus(e)
     End Sub
 
     Private Sub OnFocus(ByVal e As System.EventArgs)
-        MyBase.OnGotFocus(e)
 
-        If Not mblnHighlight Then
+        If mblnHighlight Then
             Me.Invalidate()
         End If
     End Sub
@@ -114,6 +117,7 @@ Public Class dormevanListView
         MyBase.HeaderStyle = mtypHeaderStyle
 
         SetDefaultControlStyles()
+        mblnInit = False
     End Sub
 
     Public Sub ColumnAutoSize(Optional ByVal ColumnIndex As Object = 0)
@@ -180,7 +184,7 @@ Public Property SelectedColor() As Color
 
     <EditorBrowsable(EditorBrowsableState.Never)> _
     Public Function ShouldSerializeBorderColor() As Boolean
-        Return Not mclrBorder.Equals(SystemColors.ControlDark)
+        Return Not mclrBorder.Equals(Color.Silver)
     End Function
 
     <Browsable(True)> _
@@ -322,10 +326,10 @@ Public Property SelectedColor() As Color
         Dim subItem As System.Windows.Forms.ListViewItem.ListViewSubItem = Nothing
 
         ' The loop starts at column 1, so column 0 is returned only when X lies left of column 1's
-        ' bounds. An item with a single subitem never enters the loop and yields -1.
+        ' bounds. An item with a single subitem is checked against column 0's own bounds.
         If Not item Is Nothing Then
             Dim i As Integer
-            For i = 1 To item.SubItems.Count - 1
+            For i = IIf(item.SubItems.Count = 1, 0, 1) To item.SubItems.Count - 1
                 subItem = item.SubItems(i)
                 Dim bounds As Rectangle = subItem.Bounds
 
@@ -370,6 +374,7 @@ Public Property SelectedColor() As Color
         If TypeOf enume Is IDisposable Then
             TryCast(enume, IDisposable).Dispose()
         End If
+        SetColors()
 
         Dim enumSel As Collections.IEnumerator = Me.SelectedItems.GetEnumerator
         Do While enumSel.MoveNext
