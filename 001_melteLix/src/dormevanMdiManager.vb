@@ -273,6 +273,7 @@ End Class
         End Get
         Set(ByVal Value As Integer)
             m_LineBreakHeight = Value
+            Me.OnResize(EventArgs.Empty)
         End Set
     End Property
 
@@ -449,11 +450,13 @@ End Class
         End Get
         Set(ByVal Value As Integer)
             m_TabHeight = Value
+            Me.OnResize(EventArgs.Empty)
         End Set
     End Property
 
     Protected Overrides Sub OnResize(ByVal e As EventArgs)
         Me.SetButtonLocation()
+        Me.m_Content.Location = New System.Drawing.Point(0, m_TabHeight + m_LineBreakHeight)
         Me.m_Content.Size = New System.Drawing.Size(Me.Width, Me.Height - m_TabHeight - m_LineBreakHeight)
         Me.Invalidate(False)
     End Sub
@@ -527,6 +530,7 @@ End Class
 
         Dim bsh As SolidBrush = New SolidBrush(m_FrameBackColor)
         g.FillRectangle(bsh, Me.FrameRect)
+        bsh.Dispose()
         Call DrawLineBreak(g)
         Call Me.DrawTabs(g)
         Call DrawNavigators(g)
@@ -557,6 +561,7 @@ End Class
     Private Sub DrawNavigators(g As Graphics)
         Dim bsh As SolidBrush = New SolidBrush(m_FrameBackColor)
         g.FillRectangle(bsh, Me.NavRect)
+        bsh.Dispose()
     End Sub
 
     Private Sub SetButtonLocation()
@@ -606,6 +611,7 @@ End Class
 
         Dim bsh As SolidBrush = New SolidBrush(m_TabBorderColor)
         g.FillRectangle(bsh, r)
+        bsh.Dispose()
     End Sub
 
     Private Sub GoPreviousTab()
@@ -709,7 +715,8 @@ End Class
         Catch ex As System.Exception
             MsgBox(ex.Message)
         End Try
-        ' When no name matches, the form of the last tab examined is returned.
+        ' When no name matches, Nothing is returned.
+        If nActive < 0 Then Return Nothing
         Return tab.Form
 
     End Function
@@ -816,9 +823,14 @@ End Class
     End Sub
 
     Public Sub CloseAllForm()
-        ' Child forms are only removed from Content, not closed, so form_Closing and its
-        ' warning do not run for them.
+        ' Child forms are removed from Content and disposed, not closed, so form_Closing and
+        ' its warning do not run for them.
+        Dim forms(Content.Controls.Count - 1) As Control
+        Content.Controls.CopyTo(forms, 0)
         Content.Controls.Clear()
+        For Each ctrl As Control In forms
+            ctrl.Dispose()
+        Next
         Me.m_TabForms.Clear()
         Me.ClearMdiList()
         Me.SetButtonLocation()
@@ -840,9 +852,15 @@ End Class
             End If
         End If
 
-        ' The tab and menu entry removed are those of the active tab, found by its FormId. A
-        ' cancelled close returns above and leaves both in place.
-        nActiveTab = GetIndexTabActive()
+        ' The tab and menu entry removed are those of the closing form's tab, found by its
+        ' FormId. A cancelled close returns above and leaves both in place.
+        nActiveTab = -1
+        For i As Integer = 0 To m_TabForms.Count - 1
+            If m_TabForms(i).OwnerForm Is sender Then
+                nActiveTab = i
+                Exit For
+            End If
+        Next i
         If nActiveTab > -1 Then
             Dim nFormId As Integer
             nFormId = m_TabForms(nActiveTab).FormId()
