@@ -649,16 +649,16 @@ Public Class dormevanProgressBar2
 
             Dim BorderBox As New Rectangle(0, 0, b.Width, b.Height)
 
-            ' The scale is the sum of the absolute bounds. For example, Minimum -50, Maximum 50
+            ' The scale is the span between the bounds. For example, Minimum -50, Maximum 50
             ' and Value 0 give t = 100 and a fraction of (0 + 50) / 100 = 0.5. If Minimum and
-            ' Maximum are both 0, the fraction is 0/0 (NaN), the Integer conversion below throws,
+            ' Maximum are equal, the fraction is 0/0 (NaN), the Integer conversion below throws,
             ' and the catch leaves this paint undrawn.
-            Dim t As Integer = Math.Abs(_Maximum) + Math.Abs(_Minimum)
+            Dim t As Integer = _Maximum - _Minimum
 
             ' This is the only place the fraction is recomputed, so ActualPercentage reports the
             ' value from the last paint. The exception is the Value setter, which sets it to 1 at
             ' Maximum before any repaint.
-            _ActualPercentage = CType(_Value + Math.Abs(_Minimum), Double) / CType(t, Double)
+            _ActualPercentage = CType(_Value - _Minimum, Double) / CType(t, Double)
 
             ' This local shadows the BarWidth property, so _BarWidth below is the marker width
             ' setting. The conversion rounds half to even: a 313 px bitmap at 0.5 gives 156.5,
@@ -940,6 +940,8 @@ Public Class dormevanProgressBar2
             ' Any exception above lands in the empty catch, so a failing paint leaves the control
             ' undrawn rather than raising.
             e.Graphics.DrawImage(b, 0, 0)
+            g.Dispose()
+            b.Dispose()
 
         Catch ex As Exception
             'Dont want errors at runtime.
