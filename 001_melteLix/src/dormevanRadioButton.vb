@@ -19,6 +19,7 @@ Public Class dormevanRadioButton
     ''' Invalidate triggers a repaint so WndProc redraws the circle in the hover colour.
     ''' </summary>
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
+        MyBase.OnMouseEnter(e)
         If mblnHighlight Then
             Me.Invalidate()
         End If
@@ -114,8 +115,7 @@ Public Class dormevanRadioButton
 
         mblnHighlight = True
         mclrHighlight = Color.RoyalBlue
-        ' BorderColor is serialized whenever it is not LightGray, and that includes this
-        ' ControlDark default.
+        ' BorderColor is serialized whenever it is not this ControlDark default.
         mclrBorder = SystemColors.ControlDark
 
         '###############################################################################################
@@ -218,9 +218,9 @@ Public Class dormevanRadioButton
     <EditorBrowsable(EditorBrowsableState.Never)> _
     Function ShouldSerializeBorderColor() As Boolean
 
-        ' Only serialize if it has been set to something other than LightGray.
+        ' Only serialize if it has been set to something other than ControlDark.
 
-        Return Not (mclrBorder.Equals(Color.LightGray))
+        Return Not (mclrBorder.Equals(SystemColors.ControlDark))
 
     End Function
 
