@@ -183,6 +183,7 @@ Partial Public Class dormevanTextBox
 
         ' dispose pen and graphics
         border.Dispose()
+        bkgrnd.Dispose()
         ' The Graphics wraps the window DC, so it is disposed before the DC is released.
         gr.Dispose()
         gr = Nothing
@@ -233,8 +234,8 @@ Partial Public Class dormevanTextBox
     <EditorBrowsable(EditorBrowsableState.Never)> _
     Public Function ShouldSerializeHighlightColor() As Boolean
         ' The designer writes HighlightColor to code only when it differs from
-        ' SystemColors.Highlight.
-        Return Not mclrHighlight.Equals(SystemColors.Highlight)
+        ' RoyalBlue, the field's starting value.
+        Return Not mclrHighlight.Equals(Color.RoyalBlue)
     End Function
 
     ''' <summary> sets the color of the control's border </summary>
@@ -256,8 +257,8 @@ Partial Public Class dormevanTextBox
     <EditorBrowsable(EditorBrowsableState.Never)> _
     Public Function ShouldSerializeBorderColor() As Boolean
         ' The designer writes BorderColor to code only when it differs from
-        ' SystemColors.ControlDark.
-        Return Not mclrBorder.Equals(SystemColors.ControlDark)
+        ' LightGray, the field's starting value.
+        Return Not mclrBorder.Equals(Color.LightGray)
     End Function
 
     ''' <summary> hide the BorderStyle property from the PropertyGrid </summary>
