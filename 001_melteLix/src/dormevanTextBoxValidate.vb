@@ -50,8 +50,12 @@ Partial Public Class dormevanTextBoxValid
         Set(ByVal Value As TypeCode)
             _dataType = Value
             ' reset MinValue and MaxValue after changing DataType
-            If MinValue <> "None" Then MinValue = MinValue
-            If MaxValue <> "None" Then MaxValue = MaxValue
+            Dim oldMin As String = _minValue
+            Dim oldMax As String = _maxValue
+            _minValue = "None"
+            _maxValue = "None"
+            If oldMin <> "None" Then MinValue = oldMin
+            If oldMax <> "None" Then MaxValue = oldMax
         End Set
     End Property
 
@@ -114,8 +118,10 @@ Partial Public Class dormevanTextBoxValid
                             ' ToDateTime converts a significant amount of range into DateTime,
                             ' so it may not be pratical to test validity as you type.
                         Case Else
-                            Convert.ChangeType(Text, DataType)
-                            If Not ValidMinMaxOnEdit() Then Throw New Exception("Min/max exception")
+                            If Text <> "-" Then
+                                Convert.ChangeType(Text, DataType)
+                                If Not ValidMinMaxOnEdit() Then Throw New Exception("Min/max exception")
+                            End If
                     End Select
                 End If
                 ' after error checking on minmax and datatype
@@ -182,9 +188,7 @@ Partial Public Class dormevanTextBoxValid
         If Not MinValid() Then
             Me.Text = ""
             RaiseEvent BelowMin(PassValue)
-        End If
-
-        If Not MaxValid() Then
+        ElseIf Not MaxValid() Then
             Me.Text = ""
             RaiseEvent AboveMax(PassValue)
         End If
@@ -295,14 +299,17 @@ Partial Public Class dormevanTextBoxValid
             ' ChangeType will crash here if Value is a null, 
             '  so test for Null explicitly before trying to change type:
             If TypeOf (Value) Is DBNull Then
-                Text = ""
-                RaiseSelectedValueChanged()
+                If Text = "" Then RaiseSelectedValueChanged() Else Text = ""
             Else
                 Try
                     ' Assigning Text runs OnTextChanged, so a value that fails DataType or maximum
                     ' is reverted and InvalidTextChange is raised.
-                    Text = Convert.ToString((Value))
-                    RaiseSelectedValueChanged()
+                    Dim newText As String = Convert.ToString((Value))
+                    If String.Equals(Text, newText) Then
+                        RaiseSelectedValueChanged()
+                    Else
+                        Text = newText
+                    End If
                 Catch ex As Exception
                     Throw New Exception("SelectedValue change regected.  Requires a value type convertable to a string.")
                 End Try
