@@ -37,6 +37,9 @@ Public Class dormevanVerticalLabel
 		e.Graphics.TranslateTransform(0, h)
 		e.Graphics.RotateTransform(270)
 		e.Graphics.DrawString(labelText, Me.Font, colorBrush, 0, 0)
+		lineCap.Dispose()
+		lineBrush.Dispose()
+		colorBrush.Dispose()
 
 	End Sub
 
