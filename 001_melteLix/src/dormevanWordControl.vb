@@ -234,6 +234,8 @@ Partial Public Class dormevanWordControl
             document.Close(oMissing, oMissing, oMissing)
             wd.Quit(oFalse, oMissing, oMissing)
             ReleaseObject(wd)
+            wd = Nothing
+            wordWnd = 0
             deactivateevents = False
         Catch ex As Exception
             Dim sError = ex.Message
@@ -324,6 +326,8 @@ Partial Public Class dormevanWordControl
                 End If
 
             Catch
+                deactivateevents = False
+                Throw
             End Try
 
             Config()
@@ -405,6 +409,8 @@ Partial Public Class dormevanWordControl
                 End If
 
             Catch
+                deactivateevents = False
+                Throw
             End Try
 
             Config()
@@ -419,9 +425,9 @@ Partial Public Class dormevanWordControl
         Try
             Dim ncommandbars As Int32 = wd.ActiveWindow.Application.CommandBars.Count
 
-            Dim i As Integer = 0
+            Dim i As Integer = 1
             ' Each bar is enabled on its own so one failing index does not stop the rest.
-            While i < ncommandbars
+            While i <= ncommandbars
                 Try
                     wd.ActiveWindow.Application.CommandBars(i).Enabled = True
                 Catch
@@ -503,7 +509,7 @@ Partial Public Class dormevanWordControl
             If File.Exists(sFileName & ".xml") Then File.Delete(sFileName & ".xml")
             Return doc
         Catch ex As Exception
-            Exit Try
+            MessageBox.Show(ex.Message, Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return Nothing
     End Function
