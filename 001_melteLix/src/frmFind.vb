@@ -35,7 +35,7 @@ Public Class frmFind
         sReplaceText = ""
         bMachCase = MatchCase.Checked
         bWholeWord = WholeWord.Checked
-        FindClose()
+        Me.Hide()
     End Sub
     ''' <summary>
     ''' Hides instead of closing, so the fields stay readable and the same instance can be shown
