@@ -132,6 +132,7 @@ Public Class frmListado
         If e.KeyCode = Keys.Enter Then
             btOK_Click(sender, e)
         ElseIf e.KeyCode = Keys.Escape Then
+            sModificar = Nothing
             txtCatastro.Text = Nothing
             btOK_Click(sender, e)
         End If
@@ -147,6 +148,7 @@ Public Class frmListado
     End Sub
 
     Private Sub btNoOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btNoOK.Click
+        sModificar = Nothing
         txtCatastro.Text = Nothing
         paNormal.Enabled = True
         paAdd.Visible = False
