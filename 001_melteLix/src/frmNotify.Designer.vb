@@ -67,6 +67,7 @@ Partial Friend Class frmNotify
         '
         'paBody
         '
+        Me.BackColor = System.Drawing.SystemColors.Control
         Me.paBody.BackColor = System.Drawing.Color.WhiteSmoke
         Me.paBody.BackColor2 = System.Drawing.SystemColors.Control
         Me.paBody.BorderColor = System.Drawing.Color.LightSteelBlue
@@ -113,7 +114,6 @@ Partial Friend Class frmNotify
         '
         'frmNotify
         '
-        Me.BackColor = System.Drawing.SystemColors.Control
         Me.CausesValidation = False
         resources.ApplyResources(Me, "$this")
         Me.ControlBox = False
