@@ -41,6 +41,8 @@ Partial Friend Class frmNotify
     Private _TextAlign As ContentAlignment
     Private thClose As Thread
     Private thShow As Thread
+    Private bAnimating As Boolean = False
+    Private bClosePending As Boolean = False
     ''' <summary>
     ''' Set True when the popup is closed by a click rather than by the timer or Hide; this
     ''' class never resets it.
@@ -193,6 +195,7 @@ Partial Friend Class frmNotify
         Dim i As Integer
 
         Me.Visible = True
+        bAnimating = True
         ' TopRight and TopLeft only set Left here and then fall through to the shared top
         ' slide.
         If _Direction = eMoveDirection.TopRight Then
@@ -265,6 +268,8 @@ Partial Friend Class frmNotify
         Else
             ' An unknown direction leaves the form visible where it was, with bVisible already
             ' True and no timer started.
+            bAnimating = False
+            If bClosePending Then pMeClose()
             Exit Sub
         End If
 
@@ -277,6 +282,8 @@ Partial Friend Class frmNotify
         Next
 
     timer:
+        bAnimating = False
+        If bClosePending Then pMeClose() : Exit Sub
         If DisplayTime > 0 Then Timer.Enabled = True
     End Sub
 
@@ -312,6 +319,7 @@ Partial Friend Class frmNotify
     End Sub
 
     Private Sub MeClose(ByVal sender As Object, ByVal e As System.EventArgs)
+        If bAnimating Then bClosePending = True : Exit Sub
         pMeClose()
     End Sub
     Private Sub pMeClose()
@@ -319,6 +327,8 @@ Partial Friend Class frmNotify
         ' The timer is stopped before the slide-out so a Tick cannot start a second close
         ' while the loop below is running.
         Timer.Enabled = False
+        bAnimating = True
+        If Click Then RaiseEvent ClickNotify(Me, EventArgs.Empty)
 
         If _Direction = eMoveDirection.TopRight OrElse _Direction = eMoveDirection.TopLeft Then
             'all top values
@@ -358,10 +368,10 @@ Partial Friend Class frmNotify
     End Sub
 
     ''' <summary>
-    ''' Leaving the assigned control closes and disposes the popup, not just hides it.
+    ''' Leaving the assigned control closes and disposes the popup if it is showing, not just hides it.
     ''' </summary>
     Private Sub _ParentControl_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles _ParentControl.MouseLeave
-        Hide()
+        If bVisible Then Hide()
     End Sub
     Private Sub _ParentControl_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles _ParentControl.MouseHover
         Show()
