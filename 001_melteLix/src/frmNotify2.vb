@@ -258,6 +258,7 @@ Friend Class frmNotify2
             For i = -Me.Height To 10 Step 5
                 Me.Top = i
                 RefreshMe()
+                If Me.IsDisposed Then Exit Sub
                 Threading.Thread.Sleep(10)
             Next
             'Lateral
@@ -268,6 +269,7 @@ Friend Class frmNotify2
                 For i = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width + Me.Width To System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width - (Me.Width + 10) Step -5
                     Me.Left = i
                     RefreshMe()
+                    If Me.IsDisposed Then Exit Sub
                     Threading.Thread.Sleep(10)
                 Next
             Else
@@ -275,6 +277,7 @@ Friend Class frmNotify2
                 For i = -Me.Width To 10 Step 5
                     Me.Left = i
                     RefreshMe()
+                    If Me.IsDisposed Then Exit Sub
                     Threading.Thread.Sleep(10)
                 Next
             End If
@@ -285,6 +288,7 @@ Friend Class frmNotify2
             For i = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height + Me.Height To System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - (Me.Height + 10) Step -5
                 Me.Top = i
                 RefreshMe()
+                If Me.IsDisposed Then Exit Sub
                 Threading.Thread.Sleep(10)
             Next
         End If
@@ -380,7 +384,7 @@ Friend Class frmNotify2
     End Sub
 
     Private Sub _ParentControl_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _ParentControl.MouseLeave
-        Me.Hide()
+        If Me.bVisible Then Me.Hide()
     End Sub
     Private Sub _ParentControl_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _ParentControl.MouseHover
         Me.Show()
