@@ -123,7 +123,7 @@ Public Class dormevanTableReport
             iCol = 0
             AddColumnIni()
             For Each CH As Windows.Forms.ColumnHeader In LView.Columns
-                If CH.Width > 1 Then
+                If CH.Width > 0 Then
                     ' Angle brackets are removed so header text cannot open tags.
                     AddColumnName(CH.Text.Replace("<", "").Replace(">", ""))
                 End If
@@ -206,7 +206,8 @@ Public Module ReportMod
             Dim sTmpHtml As String
             sTmpHtml = Nothing
             ' Only the name changes, for example tmp1A2B.tmp becomes tmp1A2B.html. The empty .tmp
-            ' file created by GetTempFileName is left in the folder.
+            ' file created by GetTempFileName is deleted first.
+            File.Delete(fHtml)
             fHtml = fHtml.Replace(Path.GetFileName(fHtml), Path.GetFileNameWithoutExtension(fHtml) & ".html")
             ' Collection is 1-based.
             For I As Integer = 1 To Files.Count
