@@ -91,8 +91,8 @@ Public Class Print
 
     Public Sub Dispose()
 
-        Image.Dispose()
-        gfx.Dispose()
+        If Image IsNot Nothing Then Image.Dispose()
+        If gfx IsNot Nothing Then gfx.Dispose()
         pd.Dispose()
     End Sub
 
@@ -110,7 +110,7 @@ Public Class Print
 
         If Fld.Length = 0 Then Exit Sub
 
-        If Campo = Fields.Sala AndAlso CInt(Texto) < 3 Then Texto = "X"
+        If Campo = Fields.Sala AndAlso CInt(Texto) <= 3 Then Texto = "X"
 
         Dim Txt1, Txt2 As String
 
@@ -227,6 +227,7 @@ Public Class Print
         Catch ex As Exception
             Return Nothing
         End Try
+        If sNode Is Nothing Then Return Nothing
 
         Dim Field As sField
 
