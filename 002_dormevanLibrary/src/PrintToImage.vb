@@ -48,12 +48,14 @@ Public Class PrintToImage
         ' The template is unpacked once per instance, and later calls copy the same file.
         If sBaseImageFile = Nothing Then
             sBaseImageFile = System.IO.Path.GetTempFileName()
+            System.IO.File.Delete(sBaseImageFile)
             ' Replaces only the file-name part, so the temp folder is kept; for example
             ' "tmp1A2B.tmp" becomes "tmp1A2B.png".
             sBaseImageFile = sBaseImageFile.Replace(System.IO.Path.GetFileName(sBaseImageFile), System.IO.Path.GetFileNameWithoutExtension(sBaseImageFile) & ".png")
             SaveToDisk("S89.PNG", sBaseImageFile)
         End If
         sNewFile = System.IO.Path.GetTempFileName()
+        System.IO.File.Delete(sNewFile)
         sNewFile = sNewFile.Replace(System.IO.Path.GetFileName(sNewFile), System.IO.Path.GetFileNameWithoutExtension(sNewFile) & ".png")
         System.IO.File.Copy(sBaseImageFile, sNewFile, True)
         oImage = System.Drawing.Image.FromFile(sNewFile)
@@ -65,7 +67,7 @@ Public Class PrintToImage
 
         ' Long names go on two rows 15 px apart (y 78 and 93), split by Printer.CutText.
         If NombreEstudiante.Length > 20 Then
-            Printer.CutText(NombreEstudiante, 25, sNewImage1, sNewImage2)
+            Printer.CutText(NombreEstudiante, 20, sNewImage1, sNewImage2)
             TextOnImage(CurrentImage, eType.etNombre, sNewImage1)
             TextOnImage(CurrentImage, eType.etNombre2, sNewImage2)
         Else
