@@ -109,7 +109,7 @@ Public Class dormevanReport
         Dim i As Integer
         Try
             For i = 0 To colAssign.Count - 1
-                colHtml.Add(colAssign.Item(i))
+                colHtml.Add(colAssign.Item(i).Replace("!ENC1!", "").Replace("!AO1!", "").Replace("!MC1!", "").Replace("!ENC2!", "").Replace("!AO2!", "").Replace("!MC2!", ""))
             Next
         Catch ex As Exception
             _Error = ex
@@ -260,6 +260,7 @@ Public Class dormevanReport
                 AddInfoTitle("Repaso Oral")
             Else
                 AddHeaders()
+                colAssign = New Specialized.NameValueCollection
 
                 ' Only ID_DIS values 1 to 10 are printed, in ascending order. NameValueCollection
                 ' keeps insertion order, so AddAssignments emits rows in this order. The points
