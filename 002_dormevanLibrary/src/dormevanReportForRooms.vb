@@ -118,7 +118,7 @@ Public Class dormevanReportForRooms
             ' Each room adds three columns (room, AO, MC). With 3 rooms that is 2 + 9 = 11, or 11
             ' - 3 = 8 when AO is not printed. The !COLSPAN! tokens are left in the fragments here,
             ' and this total is passed to WriteHtml instead.
-            sColSpanRooms = CInt(sColSpanRooms) + (nSalasMaximas * 3)
+            sColSpanRooms = 2 + (nSalasMaximas * 3)
             If bPrintAO = False Then sColSpanRooms = CInt(sColSpanRooms) - (nSalasMaximas)
             colHtml = New StringCollection
             colAssign = New NameValueCollection
