@@ -52,9 +52,9 @@ Public Class frmAOControl
 
     Private Sub lvLista_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvLista.ColumnClick
         lvLista.BeginUpdate()
-        If e.Column = 0 OrElse e.Column = 5 Then
+        If e.Column = 0 OrElse e.Column = 5 OrElse e.Column = 6 Then
             LViewOrder(lvLista, e.Column, ListViewColumnSort.TipoCompare.Numero, SortOrder.None)
-        ElseIf e.Column = 6 Then
+        ElseIf e.Column = 7 Then
             LViewOrder(lvLista, e.Column, ListViewColumnSort.TipoCompare.Fecha, SortOrder.None)
         Else
             LViewOrder(lvLista, e.Column, ListViewColumnSort.TipoCompare.Cadena, SortOrder.None)
@@ -88,6 +88,7 @@ Public Class frmAOControl
         For Each xmlNodo In XML_SCHOOL.DocumentElement.SelectNodes("ASIGNACIONES/*[" & LoadXPath() & "]")
             If xmlNodo.GetAttribute("ID_ASP") <> Nothing Then
                 AOItem = LoadAOItem(xmlNodo.GetAttribute("ID_ASP"))
+                If AOItem Is Nothing Then Continue For
                 ' Counts are kept as text in the columns; empty text means zero, so the first hit
                 ' writes "1".
                 If AOItem.SubItems(5).Text = Nothing Then
@@ -135,9 +136,9 @@ Public Class frmAOControl
     Private Function LoadAOItem(ByVal Id As String) As ListViewItem
         Dim AOItem As System.Windows.Forms.ListViewItem
         For Each AOItem In lvLista.Items
-            If AOItem.Text = Id Then Exit For
+            If AOItem.Text = Id Then Return AOItem
         Next
-        Return AOItem
+        Return Nothing
     End Function
     Private Sub btBuscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBuscar.Click
         LoadAOList()
