@@ -184,7 +184,8 @@ Public Class frmEntregaAsig
             .Load(Application.StartupPath & "\SCHOOL.xml")
             ' ImportNode copies the edited node into the freshly loaded document, because
             ' xmlAsignacines belongs to the tree that Load replaced.
-            .DocumentElement.ReplaceChild(.ImportNode(xmlAsignacines, True), .DocumentElement.SelectSingleNode("ASIGNACIONES"))
+            xmlAsignacines = CType(.ImportNode(xmlAsignacines, True), XmlElement)
+            .DocumentElement.ReplaceChild(xmlAsignacines, .DocumentElement.SelectSingleNode("ASIGNACIONES"))
             .Save(Application.StartupPath & "\SCHOOL.xml")
             bSaved = True
         End With
