@@ -74,7 +74,14 @@ Public Class frmListaAO
                 If Text <> Nothing Then
                     ' The search text is matched anywhere in "ID - NOMBRE", e.g. "12 - LECTURA".
                     ' Characters such as *, ?, # and [ in the text act as Like wildcards.
-                    If (pID + " - " + pNombre.ToUpper) Like "*" + Text.ToUpper + "*" Then
+                    ' A pattern that Like rejects, such as an unclosed [, is matched as plain text.
+                    Dim bCoincide As Boolean
+                    Try
+                        bCoincide = (pID + " - " + pNombre.ToUpper) Like "*" + Text.ToUpper + "*"
+                    Catch ex As ArgumentException
+                        bCoincide = (pID + " - " + pNombre.ToUpper).Contains(Text.ToUpper)
+                    End Try
+                    If bCoincide Then
                         Item = lvValor.Items.Add(pID)
                         ' LECTURA, DEMOSTRACION and DISCURSO must hold text that CBool accepts. A
                         ' missing one throws.
