@@ -1,3 +1,5 @@
+Imports System.Linq
+
 Public Class frmListado
     Public sValorId As String 'Retorna el Id del Valor 
     Public sValorText As String 'Retorna la Descripción del Valor
@@ -61,13 +63,17 @@ Public Class frmListado
                 ' The pattern is matched against "Id - DETALLE" with only the description
                 ' upper-cased. Example: typing "ana" matches "12 - ANA LOPEZ". Characters such as
                 ' ?, # and [ in the typed text act as Like wildcards.
-                If (Id & " - " & Detalle.ToUpper() Like "*" & Text.ToUpper() & "*") Then
-                    lvItem = lvValor.Items.Add(Id) 'Id
-                    lvItem.SubItems.Add(Detalle) 'Detalle
-                    If bViewLast Then
-                        lvItem.SubItems.Add(xml.GetAttribute(sAttDetalle2)) 'Detalle
+                Try
+                    If (Id & " - " & Detalle.ToUpper() Like "*" & Text.ToUpper() & "*") Then
+                        lvItem = lvValor.Items.Add(Id) 'Id
+                        lvItem.SubItems.Add(Detalle) 'Detalle
+                        If bViewLast Then
+                            lvItem.SubItems.Add(xml.GetAttribute(sAttDetalle2)) 'Detalle
+                        End If
                     End If
-                End If
+                Catch ex As ArgumentException
+                    ' Patrón incompleto: la entrada no se muestra
+                End Try
             Else
                 lvItem = lvValor.Items.Add(Id) 'Id
                 lvItem.SubItems.Add(Detalle) 'Detalle
@@ -236,7 +242,7 @@ Public Class frmListado
 
         ' Removes entries whose ID_CAT matches the disabled category. It works on a deep copy, so
         ' the element the caller passed in keeps all its entries.
-        For Each xmlData In xmlDataOut.SelectNodes("*[@ID_CAT='" & nDisableCategory.ToString.Trim & "']")
+        For Each xmlData In xmlDataOut.SelectNodes("*[@ID_CAT='" & nDisableCategory.ToString.Trim & "']").Cast(Of System.Xml.XmlElement)().ToList()
             xmlDataOut.RemoveChild(xmlData)
         Next
         xmlListaValores = xmlDataOut
