@@ -283,12 +283,16 @@ Public Class frmMantAOEst2
         XML_TMP.SetAttribute("ENTREGADA", "TRUE")
         XML_TMP.SetAttribute("TEXTO_AD", "")
         XML_TMP.SetAttribute("RESET", "FALSE")
-        ' Must stay after the column 5 update above. Change reads the selected row's column 5 to
-        ' decide whether to keep the record or drop it.
+        ' Must stay after the column updates above. Change reads the selected row's columns 5 to 7
+        ' to decide whether to keep the record or drop it.
+        Err.Clear()
         Call Change(XML_TMP)
+        Dim bChanged As Boolean = (Err.Number = 0)
         Call Alter(False, True)
-        bSaved = False
-        bAllSaved = False
+        If bChanged Then
+            bSaved = False
+            bAllSaved = False
+        End If
         Item = Nothing
         XML_TMP = Nothing
         lvLista.EndUpdate()
@@ -303,9 +307,9 @@ Public Class frmMantAOEst2
             XML_TMP = XML_SCHOOL.CreateElement("ASIGNACION")
             bNew = True
         End If
-        ' An empty column 5 means "not assigned". The old record is removed and nothing replaces
-        ' it. Otherwise the old record is removed and the new one goes at the end of ASIGNACIONES.
-        If lvLista.SelectedItems(0).SubItems(5).Text = Nothing Then
+        ' Empty columns 5, 6 and 7 mean nothing is recorded. The old record is removed and nothing
+        ' replaces it. Otherwise the old record is removed and the new one goes at the end of ASIGNACIONES.
+        If lvLista.SelectedItems(0).SubItems(5).Text = Nothing AndAlso lvLista.SelectedItems(0).SubItems(6).Text = Nothing AndAlso lvLista.SelectedItems(0).SubItems(7).Text = Nothing Then
             Try
                 If bNew = False Then
                     XML_Datos.RemoveChild(XML_TMP)
