@@ -174,6 +174,7 @@ Public Class frmMantSexo
         'Restablecemos los objetos
         XML_TMP = Nothing
         Item = Nothing
+        bNuevo = False
 
         'Alteramos la GUI
         Alter(False) 'Salir del estilo de edición
@@ -252,6 +253,7 @@ Public Class frmMantSexo
                     lvLista.Items.Remove(i) 'Borramos el valor del ListView
                     lvLista.Refresh() 'Refrescamos la vista
                     bAllSaved = False 'Todo no esta guardado
+                    bSaved = False
                 End If
             End If
         End If
