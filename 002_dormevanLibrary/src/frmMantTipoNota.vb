@@ -96,7 +96,7 @@ Public Class frmMantTipoNota
         If Me.lvLista.SelectedItems.Count > 0 Then
             Item = Me.lvLista.SelectedItems(0)
             If Not Item Is Nothing Then
-                XML_TMP = XML_Datos.SelectSingleNode("*[@ID=" & Item.Text & "]")
+                XML_TMP = XML_Datos.SelectSingleNode("*[@ID='" & Item.Text & "']")
                 Alter()
             End If
         End If
@@ -128,6 +128,7 @@ Public Class frmMantTipoNota
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
         XML_TMP = Nothing
         Item = Nothing
+        bNuevo = False
         Alter(False)
         ' bSaved returns to True only when no confirmed change is still waiting to be saved.
         If bAllSaved Then bSaved = True
@@ -181,7 +182,7 @@ Public Class frmMantTipoNota
             Dim Item As ListViewItem = Me.lvLista.SelectedItems(0)
             If Not Item Is Nothing Then
                 If MessageBox.Show("¿Desea eliminar el registro actual?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                    XML_Datos.RemoveChild(XML_Datos.SelectSingleNode("*[@ID=" & Item.Text & "]"))
+                    XML_Datos.RemoveChild(XML_Datos.SelectSingleNode("*[@ID='" & Item.Text & "']"))
                     Me.lvLista.Items.Remove(Item)
                     Me.lvLista.Refresh()
                     bAllSaved = False
