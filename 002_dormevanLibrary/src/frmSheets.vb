@@ -144,6 +144,7 @@ Public Class frmSheets
             Else
                 ' Saving closes the form itself, and Me.Close below runs afterwards as well.
                 Call btGuardar_Click(sender, e)
+                If bAllSaved = False Then Exit Sub
             End If
         End If
 
@@ -175,6 +176,7 @@ Public Class frmSheets
     ''' Any field edit marks the layout unsaved and rewrites the whole sheet into xmlSheets.
     ''' </summary>
     Private Sub Fields_Changed() Handles sfAsignacion.Changed, sfFecha.Changed, sfMensaje2.Changed, sfMensaje.Changed, sfAspecto.Changed, sfMarco.Changed, sfTitulo.Changed, sfFuente.Changed, sfAyudante.Changed, sfEstudiante.Changed, sfSalaMas.Changed, sfSala3.Changed, sfSala2.Changed, sfSala1.Changed
+        If xmlSheet Is Nothing Then Exit Sub
         bAllSaved = False
         Call ActualizaXML()
     End Sub
@@ -235,6 +237,11 @@ Public Class frmSheets
                 bAllSaved = False
                 MessageBox.Show("Configuración borrada", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 CargaHojas()
+                If cboSheets.Items.Count = 0 Then
+                    xmlSheet = Nothing
+                    lblNombre.Tag = ""
+                    lblNombre.Text = ""
+                End If
             Else
                 MessageBox.Show("Debe seleccionar la configuración a borrar", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
