@@ -98,9 +98,8 @@ Public Class frmTextoAdicional
     End Sub
 
     Private Sub Imprimir()
-        ' Errors in this method are shown by the L0 handler and it returns normally, so the
-        ' caller's Catch never sees them and the caller still closes the wait indicator and the
-        ' form.
+        ' Errors in this method are passed on by the L0 handler to the caller's Catch, which
+        ' shows them and leaves the form open.
         On Error GoTo L0
         Dim Ptr As New Print
         ' Answering No to the default printer prints nothing, yet the caller still closes the
@@ -137,12 +136,10 @@ Public Class frmTextoAdicional
         Ptr.PrintPreview()
         Exit Sub
 L0:
-        MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
 
     Private Sub AddText(ByRef Ptr As Print, ByVal Text As String, Optional ByVal Bold As Boolean = False)
-        Dim oFontB As New Font("ARIAL", 10, FontStyle.Bold)
-        Dim oFontN As New Font("ARIAL", 10, FontStyle.Regular)
         ' Y advances before drawing, so the first line lands at Y = 25, not 10.
         Me.Y += 15
         If Bold = False Then
@@ -154,4 +151,11 @@ L0:
 
     Private Y As Single
     Private X As Single
+    Private ReadOnly oFontB As New Font("ARIAL", 10, FontStyle.Bold)
+    Private ReadOnly oFontN As New Font("ARIAL", 10, FontStyle.Regular)
+
+    Private Sub frmTextoAdicional_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        oFontB.Dispose()
+        oFontN.Dispose()
+    End Sub
 End Class
