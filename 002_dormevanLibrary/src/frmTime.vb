@@ -68,7 +68,7 @@ Public Class frmTime
             _Tiempo = CInt(lblTiempo.Text)
         Else
             ' The first pair counts sixty each, so "12:34" gives 12 * 60 + 34 = 754.
-            _Tiempo = CInt(colTime(1) + colTime(2)) * 60 + CInt(colTime(3) + colTime(4))
+            _Tiempo = CInt(Val(colTime(1) + colTime(2))) * 60 + CInt(Val(colTime(3) + colTime(4)))
             If Not bPositive Then
                 _Tiempo = _Tiempo * -1
             End If
@@ -145,6 +145,8 @@ Public Class frmTime
                 ' A lone zero, signed or not, is dropped so the first digit replaces it;
                 ' ShowResult then puts the sign back.
                 If lblTiempo.Text = "0" OrElse lblTiempo.Text = "-0" Then lblTiempo.Text = ""
+                Dim nTmp As Integer
+                If Not Integer.TryParse(lblTiempo.Text & Number.ToString, nTmp) Then Exit Sub
                 lblTiempo.Text = lblTiempo.Text & Number.ToString
                 ShowResult()
             Else
