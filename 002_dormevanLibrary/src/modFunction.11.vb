@@ -4,19 +4,21 @@ Imports System.Globalization
 Partial Public Module modFunction
 
 #Region "Declaraciones partial"
+    Private culUI As CultureInfo
 #End Region
 
 #Region "Manejo de exportación a excel en tablas"
 
     Public Sub VerTabla(ByVal xmlDatos As System.Xml.XmlElement, Optional ByVal bPrint As Boolean = False)
         ChangeForOfficeVersion()
-        Dim xlapp As Object = CreateObject("Excel.Application")
+        Dim xlapp As Object
         InitWait()
         Dim nChar As Integer
         Dim nRow As Integer
         Dim objRango As Object
         Dim objExcel As Object
         Try
+            xlapp = CreateObject("Excel.Application")
             objExcel = xlapp.Workbooks.Add
             objHojaExcel = objExcel.Worksheets(1)
 
@@ -67,12 +69,12 @@ Partial Public Module modFunction
             objRango.AutoFormat(10)
             ' nChar is left by the last loop that ran: one past the last row's final value, or one
             ' past the last header if there are no rows. With three values A to C, nChar is
-            ' Asc("D") and nChar - 2 is B.
-            objRango = objHojaExcel.Range("A3", Chr(nChar - 2) + "3")
+            ' Asc("D") and nChar - 1 is C.
+            objRango = objHojaExcel.Range("A3", Chr(nChar - 1) + "3")
             objRango.Font.ColorIndex = TitleColor
-            objRango = objHojaExcel.Range("A3", Chr(nChar - 2) + (nRow).ToString)
+            objRango = objHojaExcel.Range("A3", Chr(nChar - 1) + (nRow).ToString)
             objRango.Borders.LineStyle = 1
-            objRango = objHojaExcel.Range("B3", Chr(nChar - 2) + (nRow).ToString)
+            objRango = objHojaExcel.Range("B3", Chr(nChar - 1) + (nRow).ToString)
             objRango.HorizontalAlignment = MiddleCenter
             objHojaExcel.Name = xmlDatos.GetAttribute("NOMBRE_EXCEL")
             xlapp.Visible = True
@@ -88,6 +90,7 @@ Partial Public Module modFunction
             CloseWait()
         Catch ex As Exception
             CloseWait()
+            QuitHiddenExcel(xlapp)
             MessageBox.Show(ex.Message)
             objHojaExcel = Nothing
             objExcel = Nothing
@@ -103,12 +106,13 @@ Partial Public Module modFunction
         InitWait()
         Wait("Cargando Excel para crear listado")
         ChangeForOfficeVersion()
-        Dim xlapp As Object = CreateObject("Excel.Application")
+        Dim xlapp As Object
         Dim nRow As Integer
         Dim nChar As Integer
         Dim objRango As Object
         Dim objExcel As Object
         Try
+            xlapp = CreateObject("Excel.Application")
             objExcel = xlapp.Workbooks.Add
             For Each MLvw As ListView In lvTablas
 
@@ -178,6 +182,7 @@ Partial Public Module modFunction
             CloseWait()
         Catch ex As Exception
             CloseWait()
+            QuitHiddenExcel(xlapp)
             MessageBox.Show(ex.Message, "PrintLView", MessageBoxButtons.OK, MessageBoxIcon.Error)
             objHojaExcel = Nothing
             objExcel = Nothing
@@ -187,18 +192,33 @@ Partial Public Module modFunction
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Quits an Excel that an export started and never showed; an Excel that no longer answers is
+    ''' left alone.
+    ''' </summary>
+    Private Sub QuitHiddenExcel(ByVal xlapp As Object)
+        Try
+            If xlapp IsNot Nothing AndAlso Not xlapp.Visible Then
+                xlapp.DisplayAlerts = False
+                xlapp.Quit()
+            End If
+        Catch
+        End Try
+    End Sub
+
     Public Sub ChangeForOfficeVersion(Optional ByVal bChange As Boolean = True)
         If bChange Then
             ' The caller's culture is kept in the shared field cul so that the call with False can
             ' restore it.
             cul = Thread.CurrentThread.CurrentCulture
+            culUI = Thread.CurrentThread.CurrentUICulture
             If Tipo_Office = eTipoOffice.etoIngles Then
                 Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("en-US")
                 Thread.CurrentThread.CurrentUICulture = Thread.CurrentThread.CurrentCulture
             End If
         Else
             Thread.CurrentThread.CurrentCulture = cul
-            Thread.CurrentThread.CurrentUICulture = cul
+            Thread.CurrentThread.CurrentUICulture = culUI
         End If
         Application.DoEvents()
     End Sub
