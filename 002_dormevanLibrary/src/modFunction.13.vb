@@ -75,7 +75,7 @@ Partial Public Module modFunction
 
         Try
             If sSoundFile = Nothing Then
-                sSoundFile = Path.GetTempFileName & ".wav"
+                sSoundFile = Path.GetTempFileName : File.Delete(sSoundFile) : sSoundFile &= ".wav"
 
                 SaveToDisk("sound3.wav", sSoundFile)
 
@@ -95,7 +95,7 @@ Partial Public Module modFunction
 
         Try
             If sSoundFile2 = Nothing Then
-                sSoundFile2 = Path.GetTempFileName & ".wav"
+                sSoundFile2 = Path.GetTempFileName : File.Delete(sSoundFile2) : sSoundFile2 &= ".wav"
 
                 SaveToDisk("sound2.wav", sSoundFile2)
 
@@ -361,6 +361,8 @@ Public Module MoveControl
 
     Public Sub AsignarEventos(ByVal myControl As Windows.Forms.Control, Optional ByVal bAllInnerControls As Boolean = False)
 
+        RemoveHandler myControl.MouseDown, AddressOf Control_MouseDown
+        RemoveHandler myControl.MouseMove, AddressOf Control_MouseMove
         AddHandler myControl.MouseDown, AddressOf Control_MouseDown
         AddHandler myControl.MouseMove, AddressOf Control_MouseMove
 
