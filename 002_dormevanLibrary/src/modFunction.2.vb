@@ -437,7 +437,7 @@ HISTORICO:
         ND_TipoDis = XML_DATA.DocumentElement.SelectSingleNode("HISTASIG/*[(@ID_EST='" & CursorHistorico.Item(CursorHistorico.Count - 1).Attributes("ID_EST").Value & "' and @FECHA='" & CursorHistorico.Item(CursorHistorico.Count - 1).Attributes("FECHA").Value & "')]")
         If Not ND_TipoDis Is Nothing Then
             Id_Type = ND_TipoDis.GetAttribute("ID_DIS")
-            LastDate = Cursor.Item(Cursor.Count - 1).Attributes("FECHA").Value
+            LastDate = CursorHistorico.Item(CursorHistorico.Count - 1).Attributes("FECHA").Value
             Discurso_ID = LoadDiscSiglas(ND_TipoDis.GetAttribute("ID_DIS")) & ".1"
             Return Discurso_ID
         End If
@@ -538,6 +538,7 @@ HISTORICO:
         For i = 1 To Position
             ' CompareMethod.Text makes the separator match case-insensitively.
             y = InStr(Ant, Cadena, Separator, CompareMethod.Text)
+            If y = 0 Then Exit For
             If i = Position Then
                 If y - Ant > 0 Then
                     LoadInString = Mid(Cadena, Ant, y - Ant).Trim
