@@ -116,6 +116,7 @@ Partial Public Module modFunction
         frmLista.sAttId = "ID"
         frmLista.sAttDetalle = "NAME"
         frmLista.ShowDialog()
+        frmLista.Dispose()
         If Not frmLista.sValorId = Nothing Then
             Return frmLista.sValorId & " - " & frmLista.sValorText
         Else
@@ -186,8 +187,8 @@ Partial Public Module modFunction
         FrmDia.xmlListaValores = xmlDays()
         FrmDia.sAttId = "ID"
         FrmDia.sAttDetalle = "NAME"
-        FrmDia.ShowDialog()
         FrmDia.TipoBusqueda = frmListado.TypeSearch.DiasSemana
+        FrmDia.ShowDialog()
         If Not FrmDia.sValorId = Nothing Then
             Return FrmDia.sValorId & " - " & FrmDia.sValorText
         Else
@@ -681,7 +682,7 @@ Partial Public Module modFunction
 
 
         If Not li Is Nothing Then
-            For i As Integer = 1 To li.SubItems.Count - 1
+            For i As Integer = IIf(li.SubItems.Count = 1, 0, 1) To li.SubItems.Count - 1
                 si = li.SubItems(i)
                 r = New RECT()
                 r.top = i
