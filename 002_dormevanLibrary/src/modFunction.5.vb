@@ -186,6 +186,7 @@ ErrorImg:
 
         If img Is Nothing Then
             MsgBox("Img is nothing" & vbLf & Pic.ToString)
+            Return Nothing
         End If
 
         Return img.Images(1)
@@ -194,9 +195,12 @@ ErrorImg:
 
     Public Function Fecha(ByVal sFecha As String) As String
         ChangeToEnglish()
-        Dim dDate As Date = CDate(sFecha)
-        Fecha = DayName(dDate.DayOfWeek, True) & " " & dDate.Day.ToString & " de " & MonthName(dDate.Month, True)
-        ChangeToEnglish(False)
+        Try
+            Dim dDate As Date = CDate(sFecha)
+            Fecha = DayName(dDate.DayOfWeek, True) & " " & dDate.Day.ToString & " de " & MonthName(dDate.Month, True)
+        Finally
+            ChangeToEnglish(False)
+        End Try
     End Function
 
     Public Sub ChangeToEnglish(Optional ByVal bChange As Boolean = True)
@@ -204,15 +208,16 @@ ErrorImg:
             ' Only one saved culture is kept. Calls must come in strict True/False pairs, because
             ' a second True before the False overwrites the culture to restore.
             culLan = Threading.Thread.CurrentThread.CurrentCulture
+            culLanUI = Threading.Thread.CurrentThread.CurrentUICulture
             Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.CreateSpecificCulture("en-US")
             Threading.Thread.CurrentThread.CurrentUICulture = Threading.Thread.CurrentThread.CurrentCulture
             Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
             Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.LongDatePattern = "dd/MM/yyyy"
 
         Else
-            ' Both cultures are restored from the one saved CurrentCulture.
+            ' Each culture is restored from its own saved value.
             Threading.Thread.CurrentThread.CurrentCulture = culLan
-            Threading.Thread.CurrentThread.CurrentUICulture = culLan
+            Threading.Thread.CurrentThread.CurrentUICulture = culLanUI
 
         End If
         Application.DoEvents()
@@ -425,7 +430,8 @@ ErrorImg:
         End If
         If WithTime Then
             ' The time always comes from the current clock, not from dDate.
-            STime = VB.Now.Hour.ToString.PadLeft(2, "0") + VB.Now.Minute.ToString.PadLeft(2, "0") + VB.Now.Second.ToString.PadLeft(2, "0")
+            Dim tNow As Date = VB.Now
+            STime = tNow.Hour.ToString.PadLeft(2, "0") + tNow.Minute.ToString.PadLeft(2, "0") + tNow.Second.ToString.PadLeft(2, "0")
             Return SDate & " " & STime
         Else
             Return SDate
@@ -476,8 +482,11 @@ ErrorImg:
                 For col As Integer = 0 To c
                     Try
                         lView.Items(i).SubItems(col).BackColor = Color.LightCyan
-                        If i + 1 < lView.Items.Count - 1 Then
+                        If i + 1 <= lView.Items.Count - 1 Then
                             lView.Items(i + 1).SubItems(col).BackColor = SystemColors.Window
+                        End If
+                        If i = 1 Then
+                            lView.Items(0).SubItems(col).BackColor = SystemColors.Window
                         End If
                     Catch ex As Exception
 

@@ -518,6 +518,7 @@ Partial Public Module modFunction
     Private fWait As frmWait
     Private cul As System.Globalization.CultureInfo
     Private culLan As System.Globalization.CultureInfo
+    Private culLanUI As System.Globalization.CultureInfo
 #End Region
 
 #Region "System Configuration"
