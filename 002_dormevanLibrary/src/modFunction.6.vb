@@ -4,12 +4,12 @@ Partial Public Module modFunction
     Public Sub VerPrograma(ByVal xmlPrograma As System.Xml.XmlElement, Optional ByVal bPrint As Boolean = False)
         ChangeForOfficeVersion(True)
         Dim objWorkApp As Object
-        objWorkApp = CreateObject("Excel.Application")
 
         InitWait()
 
         Dim oE As Object
         Try
+            objWorkApp = CreateObject("Excel.Application")
             Dim r, fin As Integer
             Dim xmlSemana As System.Xml.XmlElement
             oE = objWorkApp.Workbooks.Add()
