@@ -59,11 +59,11 @@ Partial Public Module modFunction
         objHojaExcel.Rows(InitRow + 3).Delete()
       Next
 
-      ' These offsets count after the deletion, so InitRow+4 is the row that sat at InitRow+9
-      ' before.
+      ' These offsets count after the deletion; InitRow+2 sits above the deleted rows and keeps
+      ' its place.
       If bVisita Then
         objHojaExcel.Rows(InitRow + 2).Value() = Nothing
-        objHojaExcel.Range("A" & (InitRow + 4).ToString, Type.Missing).Value = "Visita del Superintendente de Circuito"
+        objHojaExcel.Range("A" & (InitRow + 2).ToString, Type.Missing).Value = "Visita del Superintendente de Circuito"
       Else
         objHojaExcel.Rows(InitRow + 2).Value() = Nothing
         objHojaExcel.Range("A" & (InitRow + 2).ToString, Type.Missing).Value = "Repaso Oral"
