@@ -41,9 +41,9 @@ Partial Public Class frmEscAsignar
         AThread(2) = New Thread(AddressOf LoadIcons)
         AThread(3) = New Thread(AddressOf AsigMoveEvents)
 
-        AThread(1).Start()
-        AThread(2).Start()
-        AThread(3).Start()
+        AssignSub()
+        LoadIcons()
+        AsigMoveEvents()
 
         ' The form opens on the school day nearest to today.
         Me.dtFecha.Value = NearWeekDay(Now, dSchoolDay)
@@ -210,7 +210,7 @@ Partial Public Class frmEscAsignar
             Item.Tag = xmlNodo
             Item.SubItems(1).Text = LoadStudent(xmlNodo.GetAttribute("ID_EST"), True)
             Item.SubItems(2).Text = xmlNodo.GetAttribute("SALA")
-            Item.SubItems(3).Text = LoadAspect(xmlNodo.GetAttribute("ID_ASP"), False)
+            Item.SubItems(3).Text = LoadAspect(xmlNodo.GetAttribute("ID_ASP"), True)
             Item.SubItems(4).Text = LoadMarc(xmlNodo.GetAttribute("ID_MAR"), True)
             Item.SubItems(5).Text = LoadStudent(xmlNodo.GetAttribute("ID_AYU"), True)
             Item.SubItems(6).Text = LoadState(xmlNodo.GetAttribute("ID_ESTADO"), True)
@@ -231,6 +231,8 @@ Partial Public Class frmEscAsignar
         ' Assignments not marked as delivered are shown with a distinct back color.
         If Not CType(xmlNodo.GetAttribute("ENTREGADA"), Boolean) Then
             Item.BackColor = ColorNoEntregada
+        Else
+            Item.BackColor = lvAsignaciones.BackColor
         End If
 
         lvAsignaciones.Refresh()
@@ -471,7 +473,6 @@ Partial Public Class frmEscAsignar
     End Sub
     Private Sub btAsignar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAsignar.Click
         Dim Contador As Integer = 0
-        bAdd = True
         If ItemP IsNot Nothing AndAlso sIdPro.Trim <> vbNullString Then
             ' Column 5 holds the room count set in AddItem, and it works as the cap on
             ' assignments. Going over it only asks for confirmation; answering No cancels the add.
@@ -482,6 +483,7 @@ Partial Public Class frmEscAsignar
             End If
 
             bNuevo = True
+            bAdd = True
             XML_TMP = Nothing
             ' A new assignment starts in the room returned by NextRoom.
             Alter(, NextRoom)
