@@ -89,7 +89,7 @@ Partial Public Class frmEscAsignar
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         Finally
             Cursor = Cursors.Default
         End Try
@@ -139,10 +139,10 @@ Partial Public Class frmEscAsignar
 
             If Not sAyudante Is Nothing AndAlso sAyudante.Length > 0 Then
                 AddHelp(sAyudante)
-            End If
 
-            txtAyudante.Text = LoadText(sAyudante)
-            txtAyudante.Tag = LoadID(sAyudante)
+                txtAyudante.Text = LoadText(sAyudante)
+                txtAyudante.Tag = LoadID(sAyudante)
+            End If
 
             ' Assignments are only checked when the helper was picked by hand.
             If Not bAutomatic Then
@@ -167,6 +167,7 @@ Partial Public Class frmEscAsignar
         frmText.Texto = txtTextoAdicional.Text
         frmText.ShowDialog()
         txtTextoAdicional.Text = frmText.Texto
+        frmText.Dispose()
     End Sub
 
 #End Region
@@ -180,7 +181,9 @@ Partial Public Class frmEscAsignar
         ' Looks for the CANTICOS child whose FECHA matches the picked date in short date text,
         ' and stores the chosen student's ID in ORACION.
         Dim xmlOracion As XmlElement = XML_SCHOOL.DocumentElement.SelectSingleNode("CANTICOS")
+        If xmlOracion Is Nothing Then Exit Sub
         xmlOracion = xmlOracion.SelectSingleNode("*[@FECHA='" + dtFecha.Value.ToShortDateString + "']")
+        If xmlOracion Is Nothing Then Exit Sub
         xmlOracion.SetAttribute("ORACION", LoadID(sEst))
 
         ' Marks the screen as having unsaved changes.
@@ -277,7 +280,7 @@ Partial Public Class frmEscAsignar
         Try
             While oSW.IsRunning
                 If Me.InvokeRequired Then
-                    Me.Invoke(New MethodInvoker(AddressOf ShowTime))
+                    Me.Invoke(New MethodInvoker(AddressOf UpdateTime))
                 Else
                     lblTiempo.Text = oSW.Elapsed.Minutes.ToString.PadLeft(2, "0") & ":" & oSW.Elapsed.Seconds.ToString.PadLeft(2, "0")
                     lblTiempo.Refresh()
@@ -288,6 +291,12 @@ Partial Public Class frmEscAsignar
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub UpdateTime()
+        lblTiempo.Text = oSW.Elapsed.Minutes.ToString.PadLeft(2, "0") & ":" & oSW.Elapsed.Seconds.ToString.PadLeft(2, "0")
+        lblTiempo.Refresh()
+        modFunction.ReleaseMemmory()
     End Sub
 #End Region
 
@@ -410,7 +419,7 @@ Partial Public Class frmEscAsignar
 
             paDetalle.Visible = False
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -462,6 +471,8 @@ Partial Public Class frmEscAsignar
                 ' Only assignments for the part, the shown date and the room chosen in spSalas
                 ' are listed.
                 For Each xmlAtt In XML_Datos.SelectNodes("*[@ID_PRO='" & xmlDis.GetAttribute("ID") & "' and @FECHA='" & CType(dtFecha.Value, DateTime).ToShortDateString & "' and @SALA ='" & spSalas.Value.ToString & "']")
+                    sAsp = Nothing
+                    sMarc = Nothing
                     Try
                         If xmlAtt.GetAttribute("ID_ASP") <> "" Then
                             sAsp = LoadAspect(xmlAtt.GetAttribute("ID_ASP"), False)
