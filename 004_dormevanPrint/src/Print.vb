@@ -81,8 +81,8 @@ Public Class Print
     End Structure
 
     Public Sub Dispose()
-        Image.Dispose()
-        gfx.Dispose()
+        If Image IsNot Nothing Then Image.Dispose()
+        If gfx IsNot Nothing Then gfx.Dispose()
         pd.Dispose()
     End Sub
 
@@ -97,8 +97,8 @@ Public Class Print
         If sConfig.Lenght = 0 Then Exit Sub
 
         ' Must follow ConfigField, which picks the room position from the original number. Rooms 1
-        ' and 2 print "X" in their own box, while higher rooms print the number.
-        If Campo = Fields.Sala AndAlso CInt(Texto) < 3 Then Texto = "X"
+        ' to 3 print "X" in their own box, while higher rooms print the number.
+        If Campo = Fields.Sala AndAlso CInt(Texto) <= 3 Then Texto = "X"
 
         ' CUT false splits long text over two lines nDiference pixels apart. CUT true truncates it
         ' to Lenght.
@@ -118,9 +118,10 @@ Public Class Print
     ''' </summary>
     Private Sub CutText(ByVal CompleteText As String, ByVal Lenght As Integer, ByRef Text1 As String, ByRef Text2 As String)
         Dim n As Integer = Lenght
-        Do Until Mid(CompleteText, n, 1) = " "
+        Do Until n < 1 OrElse Mid(CompleteText, n, 1) = " "
             n -= 1
         Loop
+        If n < 1 Then n = Lenght
         Text1 = Mid(CompleteText, 1, n).Trim
         Text2 = Mid(CompleteText, n + 1, CompleteText.Length - n).Trim
     End Sub
@@ -203,6 +204,7 @@ Public Class Print
         Catch ex As Exception
             Return Nothing
         End Try
+        If xCampo Is Nothing Then Return Nothing
 
         With ConfigField
             ' Attributes are converted implicitly: TOP, LEFT and LENGHT must read as integers and
