@@ -247,9 +247,9 @@ Public Class frmConfig
             If resp = Windows.Forms.DialogResult.Yes Then
 
                 ActualizarDia()
-                bDayChanged = True
 
             End If
+            bDayChanged = False
 
 
         End If
@@ -369,11 +369,13 @@ Public Class frmConfig
 
             If resp = Windows.Forms.DialogResult.Yes Then
                 bSaved = True
-                bDayChanged = True
+                bDayChanged = False
 
                 ModMain.LoadConfig()
 
-                LoadData()
+                bInit = True
+                LoadConfigData()
+                bInit = False
             End If
 
         Else
@@ -585,11 +587,13 @@ Public Class frmConfig
 
         Dim sCat = ModFunction.SelectCategory
 
-        txtDisableCat.Text = LoadText(sCat)
-        txtDisableCat.Tag = LoadID(sCat)
+        If sCat <> Nothing Then
+            txtDisableCat.Text = LoadText(sCat)
+            txtDisableCat.Tag = LoadID(sCat)
 
-        xmlGeneral.SetAttribute("DISABLECATEGORY", CType(txtDisableCat.Tag, String))
-        nDisableCategory = txtDisableCat.Tag
+            xmlGeneral.SetAttribute("DISABLECATEGORY", CType(txtDisableCat.Tag, String))
+            nDisableCategory = txtDisableCat.Tag
+        End If
 
     End Sub
 
