@@ -58,7 +58,13 @@ Public Class frmListado
             If Text <> Nothing Then
                 ' The typed text is matched anywhere in "code - TEXT" with Like, so ?, # and [ in
                 ' it act as wildcards. An empty box shows every entry.
-                If (sValue & " - " & sText.ToUpper) Like ("*" & Text.ToUpper & "*") Then
+                Dim bMatch As Boolean = False
+                Try
+                    bMatch = (sValue & " - " & sText.ToUpper) Like ("*" & Text.ToUpper & "*")
+                Catch ex As ArgumentException
+                    ' An incomplete pattern (for example an unclosed "[") matches nothing.
+                End Try
+                If bMatch Then
                     liItem = lvValor.Items.Add(sValue)
                     liItem.SubItems.Add(sText)
                     If bViewLast Then liItem.SubItems.Add(xelValor.GetAttribute(sAttDetalle2))
@@ -192,7 +198,11 @@ Public Class frmListado
         ' Works on a deep copy so the caller's element keeps every entry; only this form's list
         ' loses the entries whose ID_CAT equals nDisableCategory.
         Dim xmlNewList As System.Xml.XmlElement = CType(xmlListaValores.CloneNode(True), System.Xml.XmlElement)
+        Dim lstBorrar As New System.Collections.Generic.List(Of System.Xml.XmlElement)
         For Each xelElemento As System.Xml.XmlElement In xmlNewList.SelectNodes("*[@ID_CAT='" & nDisableCategory.ToString.Trim & "']")
+            lstBorrar.Add(xelElemento)
+        Next
+        For Each xelElemento As System.Xml.XmlElement In lstBorrar
             xmlNewList.RemoveChild(xelElemento)
         Next
         xmlListaValores = xmlNewList
