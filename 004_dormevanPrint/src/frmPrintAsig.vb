@@ -35,6 +35,7 @@ Public Class frmPrintAsig
     Private Sub btImprimir_Click(ByVal sender As Object, _
                                  ByVal e As System.EventArgs) Handles btImprimir.Click
         Dim oFrm As frmTextoAdicional
+        Dim nIdEst As Integer = 0
 
         ' This checks the whole list, not the selection, because every row is printed.
         If lvLista.Items.Count = 0 Then
@@ -60,7 +61,8 @@ Public Class frmPrintAsig
                 ' Tag holds the ID_EST attribute. Rows whose student id matches nIdSupEsc are
                 ' skipped unless bPrintSubEsc is set; the extra-text pass below uses the same
                 ' rule.
-                If obj.Tag <> nIdSupEsc OrElse bPrintSubEsc Then
+                If obj.Tag <> Nothing Then nIdEst = CInt(obj.Tag) Else nIdEst = 0
+                If nIdEst <> nIdSupEsc OrElse bPrintSubEsc Then
                     ' Subitem indexes follow the add order in btLeerXML_Click, where 0 is FECHA:
                     ' 12=SIG_DIS, 2=SALA, 3=NOM_EST, 8=NOM_AYU, 5=FUENTE, 4=TITULO, 11=ID_MAR,
                     ' 10=ID_ASP, 9=MENSAJE, 14=VISITA. Reordering those adds breaks this call.
@@ -83,7 +85,8 @@ Public Class frmPrintAsig
 
                 obj.Selected = True
 
-                If obj.Tag <> nIdSupEsc OrElse bPrintSubEsc Then
+                If obj.Tag <> Nothing Then nIdEst = CInt(obj.Tag) Else nIdEst = 0
+                If nIdEst <> nIdSupEsc OrElse bPrintSubEsc Then
                     ' In VB an empty string equals Nothing, so rows with an empty TEXTO_AD get no
                     ' dialog.
                     If obj.SubItems(15).Text <> Nothing Then
@@ -91,6 +94,7 @@ Public Class frmPrintAsig
                         oFrm.Texto = obj.SubItems(15).Text
                         oFrm.Informacion = obj.Text & " " & obj.SubItems(3).Text
                         oFrm.ShowDialog()
+                        oFrm.Dispose()
                     End If
                 End If
 
@@ -152,6 +156,7 @@ Public Class frmPrintAsig
         Dim frm As New frmTextoAdicional
 
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -163,7 +168,7 @@ Public Class frmPrintAsig
         ' Replaces the designer filter, which has no file pattern.
         OpenFileDialog1.Filter = "DORMEVAN Export Files (*.dormevan)|*.dormevan"
         OpenFileDialog1.InitialDirectory = Application.StartupPath
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If OpenFileDialog1.FileName <> "" Then
             ' No resolver, so the loaded file cannot pull in external DTDs or entities.
