@@ -16,6 +16,9 @@ Public Class frmTextoAdicional
     Private Y As Single
     Private X As Single
 
+    Private FontArial10B As Font
+    Private FontArial10 As Font
+
     Private _bPrint As Boolean = True
     ''' <summary>
     ''' Setting this also swaps the button icon between print and save.
@@ -90,8 +93,8 @@ Public Class frmTextoAdicional
         , Me.Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = DialogResult.Cancel _
         Then Exit Sub
 
-        ' Imprimir reports its own errors and returns normally, so the dialog closes even when
-        ' printing failed or the printer prompt was declined; CloseWait runs on both paths.
+        ' Imprimir passes its errors on to the Catch below, which shows them and leaves the dialog
+        ' open; CloseWait runs on both paths.
         Try
             InitWait()
             Wait("Imprimiendo texto", eWaitType.ePrint)
@@ -121,6 +124,9 @@ Public Class frmTextoAdicional
 
         ' X and Y mark the next line; AddText moves Y down 15 before drawing, so the title lands
         ' at Y = 25.
+        Me.FontArial10B = New Font("ARIAL", 10, FontStyle.Bold)
+        Me.FontArial10 = New Font("ARIAL", 10, FontStyle.Regular)
+
         Me.X = 10
         Me.Y = 10
 
@@ -143,17 +149,17 @@ Public Class frmTextoAdicional
         ' 5 to 110.
         Ptr.AddRectangle(Pens.Black, 5, 5, 350, Me.Y + 20)
         Ptr.Print()
+        Me.DisposeFonts()
         Exit Sub
 
 L0:
-        MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Me.DisposeFonts()
+        Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
 
     '*********************************************************************
     Private Sub AddText(ByRef Ptr As Print, ByVal Text As String, Optional ByVal Bold As Boolean = False)
 
-        Dim FontArial10B As New Font("ARIAL", 10, FontStyle.Bold)
-        Dim FontArial10 As New Font("ARIAL", 10, FontStyle.Regular)
 
         ' Y advances before drawing, so a blank line still takes 15 units.
         Me.Y = Me.Y + 15
@@ -163,6 +169,12 @@ L0:
             Ptr.AddFullText(Text, FontArial10B, Brushes.Black, Me.X, Me.Y)
         End If
 
+    End Sub
+
+    '*********************************************************************
+    Private Sub DisposeFonts()
+        If Me.FontArial10B IsNot Nothing Then Me.FontArial10B.Dispose() : Me.FontArial10B = Nothing
+        If Me.FontArial10 IsNot Nothing Then Me.FontArial10.Dispose() : Me.FontArial10 = Nothing
     End Sub
 
 End Class
