@@ -71,7 +71,7 @@ Public Class frmWait
             Me._Message = Value
             ' Comparing with Nothing treats an empty or all-space message as empty, so it gets the
             ' default text.
-            If Me._Message.Trim = Nothing Then Me._Message = "un momento, por favor"
+            If Me._Message Is Nothing OrElse Me._Message.Trim = Nothing Then Me._Message = "un momento, por favor"
             Me.lblMessage.Text = TextFormat(Me._Message)
             Me.lblMessage.Refresh()
         End Set
