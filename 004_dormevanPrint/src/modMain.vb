@@ -134,7 +134,7 @@ Module modMain
     Public Function CollectionText(ByVal Text As String, ByVal Lenght As Integer, Optional ByVal sLeftText As String = Nothing) As Collection
         CollectionText = New Collection
         ' The trailing line feed makes the loop below also emit the last piece.
-        Text = sLeftText & Text & vbLf
+        Text = Text & vbLf
         Dim sMessage As String
         Dim pos2 As Integer = 1
         Dim nCount As Integer
@@ -365,6 +365,7 @@ ErrorHandler:
         pform.sAttDetalle = "NAME"
         pform.ShowDialog()
         If pform.sValorId <> Nothing Then SelectPrinter = pform.sValorId & " - " & pform.sValorText
+        pform.Dispose()
 
     End Function
     Private Function xmlPrinters() As XmlElement
