@@ -14,14 +14,14 @@ Partial Public Class frmEscAsignar
     Private Sub Load()
         Dim thLoad(4) As System.Threading.Thread
         spSala.Maximum = nSalasMaximas
-        ' Nothing in this method waits for these threads, so the steps below can run before
-        ' the handlers and move events are attached.
+        ' The handlers, icons and move events are set up on the UI thread before the steps
+        ' below run.
         thLoad(1) = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf AssignSub))
         thLoad(2) = New Threading.Thread(New System.Threading.ThreadStart(AddressOf LoadIcons))
         thLoad(3) = New Threading.Thread(New Threading.ThreadStart(AddressOf AsigMoveEvents))
-        thLoad(1).Start()
-        thLoad(2).Start()
-        thLoad(3).Start()
+        AssignSub()
+        LoadIcons()
+        AsigMoveEvents()
 
         spSala.Maximum = nSalasMaximas
         LoadSalas(spSalas)
@@ -139,9 +139,9 @@ Partial Public Class frmEscAsignar
             Item.SubItems(3).Text = CStr(xmlNodo.GetAttribute("FUENTE"))
             Item.SubItems(4).Text = LoadSex(CStr(xmlNodo.GetAttribute("SEXO_EST")), True)
             If CDbl(LoadDisCant(xmlNodo.GetAttribute("ID_DIS"))) > 1 Then
-                Item.SubItems.Add(nSalasMaximas.ToString())
+                Item.SubItems(5).Text = nSalasMaximas.ToString()
             Else
-                Item.SubItems.Add("1")
+                Item.SubItems(5).Text = "1"
             End If
             Item.SubItems(6).Text = xmlNodo.GetAttribute("ID_DIS")
             Item.SubItems(7).Text = xmlNodo.GetAttribute("SEXO_EST")
@@ -177,7 +177,7 @@ Partial Public Class frmEscAsignar
             Item.Tag = xmlNodo.GetAttribute("ID_EST")
             Item.SubItems(1).Text = LoadStudent(CStr(xmlNodo.GetAttribute("ID_EST")), True)
             Item.SubItems(2).Text = CStr(xmlNodo.GetAttribute("SALA"))
-            Item.SubItems(3).Text = LoadAspect(CStr(xmlNodo.GetAttribute("ID_ASP")), False)
+            Item.SubItems(3).Text = LoadAspect(CStr(xmlNodo.GetAttribute("ID_ASP")), True)
             Item.SubItems(4).Text = LoadMarc(CStr(xmlNodo.GetAttribute("ID_MAR")), True)
             Item.SubItems(5).Text = LoadStudent(CStr(xmlNodo.GetAttribute("ID_AYU")), True)
             Item.SubItems(6).Text = LoadState(CStr(xmlNodo.GetAttribute("ID_ESTADO")), True)
@@ -192,8 +192,8 @@ Partial Public Class frmEscAsignar
             Item.SubItems(15).Text = IIf(CBool(xmlNodo.GetAttribute("ENTREGADA")), "X", "")
             Item.SubItems(16).Text = xmlNodo.GetAttribute("TEXTO_AD")
         End If
-        ' Undelivered rows get ColorNoEntregada. This line only ever sets the colour.
-        If Not CBool(xmlNodo.GetAttribute("ENTREGADA")) Then Item.BackColor = ColorNoEntregada
+        ' Undelivered rows get ColorNoEntregada. Delivered rows get the list's colour.
+        If Not CBool(xmlNodo.GetAttribute("ENTREGADA")) Then Item.BackColor = ColorNoEntregada Else Item.BackColor = lvAsignaciones.BackColor
         lvAsignaciones.Refresh()
     End Sub
     ''' <summary>
@@ -280,7 +280,7 @@ Partial Public Class frmEscAsignar
             btCancelar.Enabled = False
             btCerrar.Enabled = False
             dtFecha.Enabled = False
-            spinComments.Value = 0
+            If XML_TMP Is Nothing Then spinComments.Value = 0
             ' New records and eAsignar mode skip the grading view. bAdd is reset here, so a
             ' later edit opens grading.
             If pTipo = eType.eAsignar OrElse bAdd Then
@@ -385,7 +385,6 @@ Partial Public Class frmEscAsignar
 
     Private Sub btAsignar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btAsignar.Click
         Dim nNewSala As Integer = 0
-        bAdd = True
         If Not ItemP Is Nothing AndAlso sIdPro.Trim <> Nothing Then
             ' Once the count reaches the limit in column 5, the user is asked first. For
             ' example, with a limit of 1 and one assignment already made, a second one needs
@@ -396,6 +395,7 @@ Partial Public Class frmEscAsignar
                     Exit Sub
                 End If
             End If
+            bAdd = True
             bNuevo = True
             XML_TMP = Nothing
             ' XML_TMP is set to Nothing so Alter builds a new record, and NextRoom supplies
