@@ -478,11 +478,11 @@ Partial Public Class frmEscAsignar
                         Next
 
                         ' After the loop nPos is the exit index plus 1, or Count plus 1 when no
-                        ' candidate was accepted. The first candidate is used when this reaches
+                        ' candidate was accepted. The first candidate is used when this exceeds
                         ' Count.
                         nPos += 1
 
-                        If nPos >= sPos.Count Then AddHelp(LoadInString(sPos.Item(0), 1, ";"))
+                        If nPos > sPos.Count Then AddHelp(LoadInString(sPos.Item(0), 1, ";"))
                     End If
 
                     btNextAO_Click(Nothing, Nothing)
