@@ -80,7 +80,7 @@ Partial Public Class frmEscAsignar
                 AddStudent(sResp)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -128,10 +128,10 @@ Partial Public Class frmEscAsignar
             If sResp IsNot Nothing AndAlso _
                 sResp.Length > 0 Then
                 AddHelp(sResp)
-            End If
 
-            txtAyudante.Text = Library.modFunction.LoadText(sResp)
-            txtAyudante.Tag = Library.modFunction.LoadID(sResp)
+                txtAyudante.Text = Library.modFunction.LoadText(sResp)
+                txtAyudante.Tag = Library.modFunction.LoadID(sResp)
+            End If
 
             ' Students are checked only when the choice was made by hand, not while values are
             ' filled in automatically.
@@ -165,6 +165,7 @@ Partial Public Class frmEscAsignar
         ' FECHA must be stored in the same current-culture short date format that
         ' ToShortDateString produces, or no node is matched.
         xmlParent = xmlParent.SelectSingleNode("*[@FECHA='" + dtFecha.Value.ToShortDateString + "']")
+        If xmlParent Is Nothing Then Exit Sub
         xmlParent.SetAttribute("ORACION", Library.modFunction.LoadID(sOracion))
         ' The chosen prayer is written into XML_SCHOOL in memory, so the form is marked as having
         ' unsaved changes.
@@ -234,6 +235,7 @@ Partial Public Class frmEscAsignar
                     Me.lblTiempo.Text = CStr(oSW.Elapsed.Minutes.ToString.PadLeft(2, "0"c)) + ":" + CStr(oSW.Elapsed().Seconds.ToString.PadLeft(2, "0"c))
                     Me.lblTiempo.Refresh()
                     Library.modFunction.ReleaseMemmory()
+                    Exit While
 
                 End If
             End While
@@ -346,6 +348,7 @@ Partial Public Class frmEscAsignar
             AddItemD(xmlHijo)
             paDetalle.Visible = False
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
     End Sub
