@@ -95,11 +95,13 @@ Public Class frmPrintAsig
                     Item.Selected = True
                     ' Same row filter as the printing loop. These dialogs appear only after all
                     ' slips have been sent.
-                    If (Item.Tag <> nIdSupEsc OrElse bPrintSubEsc) AndAlso Item.SubItems(15).Text <> Nothing Then
+                    If Item.Tag <> Nothing Then nIdEst = CInt(Item.Tag) Else nIdEst = 0
+                    If (nIdEst <> nIdSupEsc OrElse bPrintSubEsc) AndAlso Item.SubItems(15).Text <> Nothing Then
                         frm = New frmTextoAdicional
                         frm.Texto = Item.SubItems(15).Text
                         frm.Informacion = Item.Text & " " & Item.SubItems(3).Text
                         frm.ShowDialog()
+                        frm.Dispose()
                     End If
                     ReleaseMemmory()
                 Next
@@ -407,6 +409,7 @@ Public Class frmPrintAsig
     Private Sub btTextoAdicional_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTextoAdicional.Click
         Dim frm As New frmTextoAdicional
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btGuardarXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGuardarXML.Click
