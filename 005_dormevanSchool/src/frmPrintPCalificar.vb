@@ -129,6 +129,7 @@ Public Class frmPrintPCalificar
                 MessageBox.Show("Ha ocurrido un error al generar el reporte", "Reportes", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
+            Library.modFunction.CloseWait()
             MessageBox.Show("Ha ocurrido un error al generar el reporte" & vbLf & ex.Message, "Reportes", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
