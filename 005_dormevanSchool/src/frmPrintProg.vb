@@ -131,6 +131,7 @@ Public Class frmPrintProg
                     lblOracion.Text = "Oración: " & LoadStudent(xmlCantico.GetAttribute("ORACION"), True)
                     lblOracion.Tag = LoadStudent(xmlCantico.GetAttribute("ORACION"), True)
                 Else
+                    lblOracion.Text = "Oración: "
                     lblOracion.Tag = ""
                 End If
 
@@ -278,6 +279,7 @@ Public Class frmPrintProg
                 MessageBox.Show("Ha ocurrido un error al generar el reporte", "Reportes", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
+            CloseWait()
             MessageBox.Show("Ha ocurrido un error al generar el reporte" & vbLf & ex.Message, "Reportes", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
