@@ -261,6 +261,7 @@ Public Class frmMantAsigEst
     End Sub
 
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
         XML_TMP = Nothing
         Item = Nothing
         Alter(False)

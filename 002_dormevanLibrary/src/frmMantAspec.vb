@@ -307,6 +307,7 @@ Public Class frmMantAspec
         XML_TMP = Nothing
     End Sub
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
         XML_TMP = Nothing : Item = Nothing
         Alter(False)
         If bAllSaved Then bSaved = True
@@ -403,6 +404,7 @@ Public Class frmMantAspec
         XML_TMP_Det = Nothing
     End Sub
     Private Sub btNoModificarD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificarD.Click
+        bNuevo = False
         XML_TMP_Det = Nothing : ItemD = Nothing
         AlterD(False)
         If bAllSaved Then bSaved = True

@@ -130,6 +130,7 @@ Public Class frmMantCateg
         XML_TMP = Nothing
     End Sub
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
         XML_TMP = Nothing
         Item = Nothing
         Me.Alter(False)
@@ -332,6 +333,7 @@ Public Class frmMantCateg
         Me.txtTipDisc.Tag = LoadID(Dispot)
     End Sub
     Private Sub btNoModificarD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificarD.Click
+        bNuevo = False
         XML_TMP_Cat = Nothing
         ItemD = Nothing
         Call Me.AlterD(False)

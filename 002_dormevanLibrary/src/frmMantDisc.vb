@@ -298,6 +298,7 @@ Public Class frmMantDisc
         XML_TMP = Nothing
     End Sub
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
         XML_TMP = Nothing
         Item = Nothing
         Alter(False)

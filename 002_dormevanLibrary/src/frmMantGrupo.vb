@@ -124,6 +124,7 @@ Public Class frmMantGrupo
     End Sub
 
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
         XML_TMP = Nothing
         Item = Nothing
         Alter(False)

@@ -150,6 +150,7 @@ Public Class frmMantMarcos
     End Sub
 
     Private Sub btNoModificar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
         XML_TMP = Nothing
         Item = Nothing
         Call Alter(False)

@@ -210,6 +210,7 @@ L0:
     End Sub
 
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
         XML_TMP = Nothing
         Item = Nothing
 

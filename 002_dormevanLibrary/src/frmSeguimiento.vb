@@ -646,6 +646,7 @@ Public Class frmSeguimiento
 	End Sub
 
 	Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+		bNuevo = False
 		XML_TMP = Nothing
 		Item = Nothing
 		Alter(False)

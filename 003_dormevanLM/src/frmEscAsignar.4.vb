@@ -56,6 +56,7 @@ Partial Public Class frmEscAsignar
         paCalificar.Visible = False
     End Sub
     Private Sub btNoModificar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
         XML_TMP = Nothing : ItemP = Nothing
         Alter(False, 1)
         paAOs.Visible = False

@@ -372,6 +372,7 @@ Public Class frmEscProgImport
     End Sub
 
     Private Sub btNoModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNoModificar.Click
+        bNuevo = False
 
         XML_TMP = Nothing
         Item = Nothing
