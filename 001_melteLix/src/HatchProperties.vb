@@ -177,7 +177,8 @@ Friend Class HatchPropertiesConverter
             End If
 
             Return MyBase.ConvertTo(context, culture, value, destinationType)
-        Catch
+        Catch ex As Exception
+            Throw New System.ArgumentException(ex.Message, ex)
         End Try
 
         ' Throw an exception if we get this far
