@@ -30,7 +30,9 @@ Public Class dormevanPallet
         For i = 1 To 12 * 18
             ' Example: a swatch at x 3, y 2 starts at (50, 18). The 24 by 16 cell leaves a 4 pixel
             ' gap.
-            g.FillRectangle(New SolidBrush(pallet_colors(i).Color), (pallet_colors(i)._x - 1) * 24 + 2, (pallet_colors(i)._y - 1) * 16 + 2, 20, 12)
+            Using br As New SolidBrush(pallet_colors(i).Color)
+                g.FillRectangle(br, (pallet_colors(i)._x - 1) * 24 + 2, (pallet_colors(i)._y - 1) * 16 + 2, 20, 12)
+            End Using
             If i = selected Then
                 pen = New Pen(Color.Black, 2)
                 pen2 = New Pen(Color.White, 1)
@@ -40,6 +42,8 @@ Public Class dormevanPallet
             End If
             g.DrawRectangle(pen, (pallet_colors(i)._x - 1) * 24 + 2, (pallet_colors(i)._y - 1) * 16 + 2, 20, 12)
             g.DrawRectangle(pen2, (pallet_colors(i)._x - 1) * 24 + 2, (pallet_colors(i)._y - 1) * 16 + 2, 19, 11)
+            pen.Dispose()
+            pen2.Dispose()
         Next
     End Sub
     Private Sub pallet_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
