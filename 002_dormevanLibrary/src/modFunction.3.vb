@@ -11,9 +11,9 @@ Partial Public Module modFunction
         Dim Patrones() As String
         Dim index As Integer
 
-        ' The added vbLf ends the last paragraph so the loop handles it too. CutText also puts
+        ' The added vbLf ends the last paragraph so the loop handles it too. CutText puts
         ' sLeftText at the start of each line it returns.
-        Text = sLeftText & Text & vbLf
+        Text = Text & vbLf
         a = 1
         For i = 1 To Text.Length
             If Mid(Text, i, 1) = vbLf Then
@@ -42,7 +42,7 @@ Partial Public Module modFunction
         Dim index As Integer
         Dim X As Integer
 
-        Text = sLeftText & Text & vbLf
+        Text = Text & vbLf
         a = 1
         For i = 1 To Text.Length
             If Mid(Text, i, 1) = vbLf Then
