@@ -134,6 +134,7 @@ Public Class frmHTML
                 GoTo Retry
             Else
                 MsgBox("Ha ocurrido un error al intentar abrir el reporte en Excel" & vbLf & vbLf & ex.Message)
+                ChangeForOfficeVersion(False)
                 Exit Function
             End If
         End Try

@@ -26,8 +26,8 @@ Partial Public Module modFunction
         Wait("Cargando Excel para crear listado")
         ChangeForOfficeVersion(True)
         'Abro el libro Excel
-        xlApp = CreateObject("Excel.Application")
         Try
+            xlApp = CreateObject("Excel.Application")
             xlLibro = xlApp.Workbooks.Add
 
             'Abro la primera hoja
