@@ -1090,6 +1090,7 @@ Err_btPrint2Click:
 			Ptr.AddFullText(Label, oFont, Brushes.Black, X, Y)
 			Ptr.AddFullText(Text, oFont2, Brushes.Black, xPos, Y)
 		End If
+		oFont.Dispose() : oFont2.Dispose()
 	End Sub
 
 #End Region
