@@ -257,8 +257,8 @@ Public Class frmConfig
     End Sub
 
     ''' <summary>
-    ''' Reverts the in-memory changes. LoadConfig runs first and LoadData then fills the controls
-    ''' again; bInit is already False at this point.
+    ''' Reverts the in-memory changes. LoadConfig runs first and LoadConfigData then fills the
+    ''' controls again under bInit.
     ''' </summary>
     Private Sub btCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancelar.Click
         If Not bSaved Then
@@ -267,7 +267,10 @@ Public Class frmConfig
                 bSaved = True
                 bDayChanged = False
                 LoadConfig()
-                LoadData()
+                xmlGeneral = XML_CONFIG.DocumentElement.SelectSingleNode("GENERAL")
+                bInit = True
+                LoadConfigData()
+                bInit = False
             End If
         Else
             MessageBox.Show("No hay cambios a ser cancelados", Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -394,6 +397,7 @@ Public Class frmConfig
 
     Private Sub lnkDisableCat_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDisableCat.LinkClicked
         Dim sTmp As String = SelectCategory()
+        If sTmp = Nothing Then Exit Sub
         txtDisableCat.Text = LoadText(sTmp)
         txtDisableCat.Tag = LoadID(sTmp)
 
