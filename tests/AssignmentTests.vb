@@ -99,6 +99,7 @@ Public Class AssignmentTests
             Answers.Enqueue(Pick("Ana")) : Link(f, "lnkEstudiante")
             Assert.Equal(3, Picked.Count) ' those allowed part 2: Juan, Ana, Eva
             Answers.Enqueue(Pick("Eva")) : Link(f, "lnkAyudante")
+            Click(f, "btAyu") ' the list of next helpers, cancelled: Eva stays
             Answers.Enqueue(Pick("Pausas")) : Link(f, "lnkAspecto")
             Answers.Enqueue(Pick("Visita")) : Link(f, "lnkMarco")
             Member(Of Control)(f, "txtMensaje").Text = "Traer Biblia"

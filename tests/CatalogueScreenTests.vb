@@ -206,6 +206,15 @@ Public Class CatalogueScreenTests
             Assert.Equal(saved, Rows("//" & section & "/*"))
             ClickMenu(main, menu)
             Assert.Equal(saved.Length, Listed(main.ActiveMdiChild).Length)
+            ' an add that is discarded leaves the next edit in its place
+            f = main.ActiveMdiChild
+            Add(f, "txtNombre", "Tres", field, first)
+            Ctl(Of Button)(f, "btAgregar").PerformClick()
+            Ctl(Of Button)(f, "btNoModificar").PerformClick()
+            RowThen(f, "lvLista", ids(1), "btModificar")
+            Fill(f, "btSiModificar", field, first)
+            Save(f)
+            Assert.StartsWith(ids(1) & "|", Rows("//" & section & "/*")(saved.Length - 1))
         Finally
             CloseMain(main)
         End Try

@@ -216,6 +216,13 @@ Public Class DataScreenTests
             Click(f, "btSiModificar", "btGuardar")
             Dim a = LoadXml("SCHOOL.xml").SelectNodes("//ASIGNACION[@ID_EST='5']").Cast(Of XmlElement)().Single()
             Assert.Equal({"", "1", "TRUE", "TRUE", "FALSE"}, {a.GetAttribute("ID"), a.GetAttribute("ID_ASP"), a.GetAttribute("ASIGNACION"), a.GetAttribute("EJERCICIOS"), a.GetAttribute("CONCLUSION")})
+            ' Asignado unticked with Ejercicios still ticked keeps the record
+            Row(f, "1")
+            Click(f, "btModificar")
+            Fill(f, "ckAsig=False")
+            Click(f, "btSiModificar", "btGuardar")
+            a = LoadXml("SCHOOL.xml").SelectNodes("//ASIGNACION[@ID_EST='5']").Cast(Of XmlElement)().Single()
+            Assert.Equal({"FALSE", "TRUE"}, {a.GetAttribute("ASIGNACION"), a.GetAttribute("EJERCICIOS")})
             ' a cancel reloads the data, and what is marked afterwards still saves
             ClickCell(f, "2", 6)
             Answers.Enqueue(Press("Yes"))

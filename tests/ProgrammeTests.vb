@@ -236,6 +236,10 @@ Public Class ProgrammeTests
             Answers.Enqueue(Press("OK"))
             Click(f, "btGuardar")
             Assert.Equal({"FALSE", "TRUE"}, LoadXml("SCHOOL.xml").SelectNodes("//ASIGNACIONES/*").Cast(Of XmlElement)().Select(Function(a) a.GetAttribute("ENTREGADA")).ToArray())
+            ' a tick after the save reaches the program's data: the month loaded again shows it
+            lv.Items.Cast(Of ListViewItem)().First(Function(i) Not i.Checked).Checked = True
+            Answers.Enqueue(Press("Yes")) : Click(f, "btAgregarMes")
+            Assert.Equal(2, lv.Items.Cast(Of ListViewItem)().Count(Function(i) i.Checked))
             ' with both ticked, "Sin entregar" keeps none
             lv.Items(0).Checked = True : lv.Items(1).Checked = True
             Click(f, "btSoloSinEntregar")

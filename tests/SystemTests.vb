@@ -96,6 +96,9 @@ Public Class SystemTests
             ' a change, Cancelar, another change, Guardar: the day never changed
             Member(Of TextBox)(f, "txtCongregacion").Text = "Central"
             Answers.Enqueue(Press("Yes")) : Click(f, "btCancelar")
+            ' the values Cancelar reloaded are no change of their own
+            Click(f, "btCancelar")
+            Assert.Contains(Seen, Function(s) s.Contains("No hay cambios a ser cancelados"))
             Member(Of TextBox)(f, "txtCongregacion").Text = "Norte"
             Click(f, "btGuardar")
             Assert.Equal(0, asked())
