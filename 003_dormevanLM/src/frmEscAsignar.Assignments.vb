@@ -31,15 +31,9 @@ Partial Public Class frmEscAsignar
 #End Region
 #Region "Métodos Principales"
     Private Sub Load()
-        Dim AThread(4) As Thread
-
         LoadSalas(Me.spSala)
         LoadSalas(Me.spSalas)
         LoadSalas(Me.spSalasB)
-
-        AThread(1) = New Thread(AddressOf AssignSub)
-        AThread(2) = New Thread(AddressOf LoadIcons)
-        AThread(3) = New Thread(AddressOf AsigMoveEvents)
 
         AssignSub()
         LoadIcons()

@@ -12,13 +12,9 @@ Partial Public Class frmEscAsignar
         TouchFull(Me)
     End Sub
     Private Sub Load()
-        Dim thLoad(4) As System.Threading.Thread
         spSala.Maximum = nSalasMaximas
         ' The handlers, icons and move events are set up on the UI thread before the steps
         ' below run.
-        thLoad(1) = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf AssignSub))
-        thLoad(2) = New Threading.Thread(New System.Threading.ThreadStart(AddressOf LoadIcons))
-        thLoad(3) = New Threading.Thread(New Threading.ThreadStart(AddressOf AsigMoveEvents))
         AssignSub()
         LoadIcons()
         AsigMoveEvents()
