@@ -2,13 +2,13 @@ Imports System.Reflection
 Imports dormevan.LM
 Imports dormevan.Library
 
-''' <summary>Assigning, grading and following students (issue rows Asignaciones, Calificar, Seguimiento).</summary>
+''' <summary>Assigning, grading and following students (Asignaciones, Calificar, Seguimiento).</summary>
 Public Class AssignmentTests
 
     Private Const Day As String = "09/01/2025"
     Private Shared ReadOnly Picked As New List(Of String)
 
-    ''' <summary>Four students, a men-only part 1 and a part 2 with helper on one day (xml_data.md §7); allow lists who may give which part (student*10+part).</summary>
+    ''' <summary>Four students, a men-only part 1 and a part 2 with helper on one day; allow lists who may give which part (student*10+part).</summary>
     Private Shared Sub Seed(ByVal allow As Integer(), Optional ByVal assignments As String = "")
         Dim est = Function(id As Integer, name As String, sex As Integer) String.Format("<E ID=""{0}"" NOMBRE=""{1}"" APELLIDOS=""Paz"" SEXO=""{2}"" ID_CAT=""{2}"" ID_GRUPO="""" TELEFONO="""" FECHA_ING=""05/01/2024"" DETALLE="""" ORACION=""FALSE"" />", id, name, sex)
         Dim dis = Function(id As Integer, sex As Integer, helper As String) String.Format("<D ID=""{0}"" SIGLAS=""P{0}"" NOMBRE=""Parte{0}"" TIEMPO=""4"" MENSAJE="""" DETALLE="""" MESES=""1"" AYUDANTE=""{2}"" ASIGNACION=""TRUE"" EJERCICIOS=""TRUE"" CONCLUSION=""TRUE"" CANTIDAD=""1"" SEXO_EST=""{1}"" LECTURA=""TRUE"" DEMOSTRACION=""TRUE"" DISCURSO=""TRUE"" />", id, sex, helper)
