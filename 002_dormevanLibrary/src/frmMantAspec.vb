@@ -338,6 +338,9 @@ Public Class frmMantAspec
             Else
                 sIdAsp = vbNullString
             End If
+        Else
+            sIdAsp = vbNullString
+            Me.lvDetalle.Items.Clear()
         End If
     End Sub
     'Añadir un Item al Listview

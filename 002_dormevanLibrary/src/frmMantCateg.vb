@@ -324,6 +324,9 @@ Public Class frmMantCateg
             Else
                 sIdCat = Nothing
             End If
+        Else
+            sIdCat = Nothing
+            lvDetalle.Items.Clear()
         End If
     End Sub
     Private Sub lnkTipo_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTipo.LinkClicked
