@@ -579,8 +579,8 @@ Public Class frmMantEst
 
     End Sub
     ''' <summary>
-    ''' sIdEst follows the first selected student. With no selection, both sIdEst and lvDetalle keep
-    ''' their previous contents.
+    ''' sIdEst follows the first selected student. With no selection, both sIdEst and lvDetalle are
+    ''' cleared.
     ''' </summary>
     Private Sub CargaDiscursos()
         Dim Item As ListViewItem
@@ -598,6 +598,9 @@ Public Class frmMantEst
             Else
                 sIdEst = Nothing
             End If
+        Else
+            sIdEst = Nothing
+            Me.lvDetalle.Items.Clear()
         End If
     End Sub
     ''' <summary>
@@ -879,6 +882,7 @@ Public Class frmMantEst
     ''' dtFecha belongs to the edit panel. Outside editing, Alter(False) has set it to today.
     ''' </summary>
     Private Sub btSeguimiento_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btSeguimiento.Click
+        Dim Item As ListViewItem
         If Me.lvLista.SelectedItems.Count > 0 Then
             Item = Me.lvLista.SelectedItems(0)
             If Item IsNot Nothing Then
