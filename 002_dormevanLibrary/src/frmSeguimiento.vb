@@ -69,12 +69,12 @@ Public Class frmSeguimiento
 	Private Sub LoadData()
 		Dim ThreadQueue(2) As System.Threading.Thread
 
-		' These two threads run alongside the rest of LoadData; nothing waits for them to finish.
+		' The icons and move events are set up on the form's thread, before the lists are loaded.
 		ThreadQueue(0) = New System.Threading.Thread(AddressOf LoadIcons)
 		ThreadQueue(1) = New System.Threading.Thread(AddressOf AsigMoveEvents)
 
-		ThreadQueue(0).Start()
-		ThreadQueue(1).Start()
+		LoadIcons()
+		AsigMoveEvents()
 
 		LoadAspectos(lvAspectos)
 		LoadMarcos()
@@ -91,13 +91,14 @@ Public Class frmSeguimiento
 	End Sub
 
 	''' <summary>
-	''' Sends any disposal through the same save prompt as btCerrar, and ignores whatever that
+	''' Sends any disposal through the same save prompt as btCerrar, and shows whatever that
 	''' second pass raises.
 	''' </summary>
 	Private Sub frmSeguimiento_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
 		Try
 			Call btCerrar_Click(sender, e)
-		Catch
+		Catch ex As Exception
+			MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
 
@@ -698,6 +699,7 @@ Public Class frmSeguimiento
 
 				bSaved = True
 				bAllSaved = True
+				LoadTotalData()
 				VerSeguimiento(txtEstudiante.Tag)
 			End If
 		Else
