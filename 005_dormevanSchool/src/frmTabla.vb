@@ -62,9 +62,9 @@ Public Class frmTabla
         m_Thread(3) = New Threading.Thread(AddressOf AsignaF5)
 
 
-        m_Thread(1).Start()
-        m_Thread(2).Start()
-        m_Thread(3).Start()
+        LoadIcons()
+        AsignaMoveEvents()
+        AsignaF5()
 
 
         LoadCategories()
@@ -996,13 +996,14 @@ L0:
 
     ''' <summary>
     ''' Scans from the rightmost date column down to column 2 and returns the first non-empty cell
-    ''' along with its header. Returns Nothing when the row has no cells filled.
+    ''' along with its header. Returns Nothing, and clears LastDate, when the row has no cells filled.
     ''' </summary>
     Private Function LocalLoadLastSpeech(ByVal Item As ListViewItem, ByRef LastDate As String) As String
         On Error Resume Next
 
         Dim nRow As Integer
         Dim sCol2 As String
+        LastDate = Nothing
         For nRow = Me.lvTabla.Columns.Count - 1 To 2 Step -1
             If Not Item.SubItems.Item(nRow).Text = Nothing Then
                 LastDate = Me.lvTabla.Columns.Item(nRow).Text
