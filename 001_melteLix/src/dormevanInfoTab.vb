@@ -139,7 +139,7 @@ Public Class dormevanInfoTab
             If Value = eIconDisplay.None Then
                 Me.picImg.Image = Nothing
             Else
-                Me.picImg.Image = ImageList.Images.Item(CInt(Value))
+                Me.picImg.Image = ImageList.Images.Item(CInt(Value) - 1)
             End If
             Me.picImg.Refresh()
         End Set
