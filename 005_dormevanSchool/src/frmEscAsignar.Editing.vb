@@ -452,7 +452,6 @@ Partial Public Class frmEscAsignar
             ' the current count up to it. For example, with 1 existing and 3 wanted, two are
             ' created. Nothing is created if the count is already reached.
             For nAsig As Integer = lvAsignaciones.Items.Count To CInt(ItemP.SubItems(5).Text) - 1
-                Cant += 1
                 btAsignar_Click(Nothing, Nothing)
                 LoadTable()
                 Dim sPos As StringCollection = frmT.LoadAutomaticSelection(sIdDisPro, spSala.Value.ToString, 1, dtFecha.Value.ToShortDateString, sIdSexo)
@@ -488,7 +487,10 @@ Partial Public Class frmEscAsignar
                     btNextAO_Click(Nothing, Nothing)
 
                     btSiModificar_Click(Nothing, Nothing)
+                    Cant += 1
                     Application.DoEvents()
+                Else
+                    btNoModificar_Click(Nothing, Nothing)
                 End If
             Next
         Next
