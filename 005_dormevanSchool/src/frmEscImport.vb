@@ -52,7 +52,7 @@ Public Class frmEscImport
         If Not bAllSaved Then
             ' Any answer other than No saves; otherwise the in-memory data is reloaded to drop the
             ' changes.
-            If Not bSaveOnClose AndAlso MessageBox.Show("Aún no a guardado los cambios realizados." + ControlChars.Lf + "¿Desea guardarlos antes de salir?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.No Then
+            If bSaveOnClose AndAlso MessageBox.Show("Aún no a guardado los cambios realizados." + ControlChars.Lf + "¿Desea guardarlos antes de salir?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.No Then
                 Call Guardar()
             Else
                 bSaved = True

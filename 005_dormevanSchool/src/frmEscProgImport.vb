@@ -499,7 +499,7 @@ Public Class frmEscProgImport
 
         If bAllSaved = False Then
 
-            If bSaveOnClose Then
+            If Not bSaveOnClose Then
 
                 ' Flags are cleared before LoadTotalData, the same call Cancelar makes, and the
                 ' document is not saved on this path.
