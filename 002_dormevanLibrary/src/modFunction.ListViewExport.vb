@@ -231,6 +231,7 @@ Partial Public Module modFunction
 
         Catch ex As Exception
             CloseWait()
+            QuitHiddenExcel(xlApp)
 
             MessageBox.Show(ex.Message, "PrintLView", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
@@ -249,7 +250,7 @@ Partial Public Module modFunction
     ''' <summary>
     ''' With Cancel False, the form is saved without asking. With Cancel True, the user is asked,
     ''' and No calls Cancelar. fForm is late-bound and must expose Text, Guardar and Cancelar.
-    ''' Errors are ignored so closing goes on.
+    ''' Errors are shown, and closing goes on.
     ''' </summary>
     Public Sub FormDisposing(ByVal fForm As Object, ByVal Saved As Boolean, Optional ByVal Cancel As Boolean = True)
         Try
@@ -264,14 +265,14 @@ Partial Public Module modFunction
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, fForm.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Public Function ReadFile(ByVal FullPath As String) As String
         Try
-            ' A byte order mark selects its own encoding. Otherwise the file is read as ASCII, so
-            ' bytes above 127 become "?".
-            Dim myFile As New System.IO.StreamReader(FullPath, System.Text.Encoding.ASCII, True)
+            ' A byte order mark selects its own encoding. Otherwise the file is read as UTF-8, the
+            ' encoding WriteFile writes.
+            Dim myFile As New System.IO.StreamReader(FullPath, System.Text.Encoding.UTF8, True)
             Dim sAux As String
             sAux = myFile.ReadToEnd
             myFile.Close()
