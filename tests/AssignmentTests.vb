@@ -216,8 +216,8 @@ Public Class AssignmentTests
         End Try
     End Sub
 
-    ''' <summary>Adds a suggestion (counsel point 2) on the follow-up screen and saves it.</summary>
-    Private Shared Sub Suggest(ByVal fs As frmSeguimiento, ByVal text As String, ByVal applied As Boolean)
+    ''' <summary>Adds a suggestion (counsel point 2) on the follow-up screen and saves it, unless told not to.</summary>
+    Private Shared Sub Suggest(ByVal fs As frmSeguimiento, ByVal text As String, ByVal applied As Boolean, Optional ByVal save As Boolean = True)
         Dim tabs = Member(Of TabControl)(fs, "TabControl1")
         tabs.SelectedTab = tabs.TabPages.Cast(Of TabPage)().First(Function(t) t.Text = "Sugerencias")
         Pump(100)
@@ -226,7 +226,7 @@ Public Class AssignmentTests
         Answers.Enqueue(Pick("Pausas")) : Link(fs, "lnkAspecto")
         Member(Of CheckBox)(fs, "ckApli").Checked = applied
         Click(fs, "btSiModificar")
-        Click(fs, "btGuardar")
+        If save Then Click(fs, "btGuardar")
     End Sub
 
     <Fact>
@@ -259,6 +259,19 @@ Public Class AssignmentTests
             Answers.Enqueue(Press("Yes")) : Click(fs, "btBorrar")
             Click(fs, "btGuardar")
             Assert.Equal({"Segunda bis"}, Values("DATA.xml", "//SUGERENCIAS/*[@ID_EST='1']/@DETALLE"))
+            ' a suggestion added and then cancelled is gone, and a later save does not write it
+            Suggest(fs, "Cancelada", False, False)
+            Answers.Enqueue(Press("Yes")) : Click(fs, "btCancelar")
+            Assert.Equal(1, Member(Of ListView)(fs, "lvSugerencias").Items.Count)
+            Click(fs, "btGuardar")
+            Assert.Equal({"Segunda bis"}, Values("DATA.xml", "//SUGERENCIAS/*[@ID_EST='1']/@DETALLE"))
+            ' closed with an unsaved suggestion whose save fails: the failure is told
+            Suggest(fs, "Sin guardar", False, False)
+            IO.File.Delete(DataPath("DATA.xml"))
+            Answers.Enqueue(Press("Yes"))
+            fs.Dispose()
+            Pump()
+            Assert.Contains(Seen, Function(s) s.Contains("DATA.xml"))
         Finally
             CloseMain(main)
         End Try

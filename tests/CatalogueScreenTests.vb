@@ -112,7 +112,7 @@ Public Class CatalogueScreenTests
     End Sub
 
     ''' <summary>Deleting a category takes its part-type links; closing with unsaved changes asks, and
-    ''' FormDisposing reaches Guardar or (late-bound, any case) cancelar.</summary>
+    ''' FormDisposing reaches Guardar or (late-bound, any case) cancelar, and tells a save that fails.</summary>
     <Fact>
     Public Sub CategoryDeletionTakesItsLinksAndClosingSavesOrDrops()
         ResetData()
@@ -130,12 +130,22 @@ Public Class CatalogueScreenTests
             ClickMenu(main, "mnuMantCat")
             f = Child(Of frmMantCateg)(main)
             Delete(f, "1")
+            ' nothing is selected now, so the deleted category's links are no longer listed
+            Assert.Empty(Ctl(Of ListView)(f, "lvDetalle").Items)
             Answers.Enqueue(Press("Yes"))
             f.Close()
             Pump()
             Assert.Empty(Rows("//CATEGORIA[@ID=1]"))
             Assert.Empty(Rows("//DISXCAT[@ID_CAT=1]"))
             Assert.NotEmpty(Rows("//DISXCAT[@ID_CAT=2]"))
+            ClickMenu(main, "mnuMantCat")
+            f = Child(Of frmMantCateg)(main)
+            Delete(f, "2")
+            IO.File.Delete(DataPath("DATA.xml"))
+            Answers.Enqueue(Press("Yes"))
+            f.Close()
+            Pump()
+            Assert.Contains(Seen, Function(s) s.Contains("DATA.xml"))
         Finally
             CloseMain(main)
         End Try

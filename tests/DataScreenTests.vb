@@ -127,7 +127,7 @@ Public Class DataScreenTests
 
     <Fact>
     Public Sub DeletingAStudentTakesHisRecordsAndLaterEditsAndCancelsStillSave()
-        ResetData(Luis & "||HISTASIG|<HIST ID_EST=""5"" FECHA=""03/12/2026"" ID_DIS=""1"" />", "ASIGNACIONES|<ASIGNACION ID="""" ID_EST=""5"" ID_ASP=""13"" CONCLUSION=""TRUE"" /><ASIGNACION ID="""" ID_EST=""5"" ID_ASP=""3"" CONCLUSION=""TRUE"" />")
+        ResetData(Luis & "||HISTASIG|<HIST ID_EST=""5"" FECHA=""03/12/2026"" ID_DIS=""1"" />||DISXESTS|<DISXEST ID_EST=""5"" ID_DIS=""1"" SALA=""0"" />", "ASIGNACIONES|<ASIGNACION ID="""" ID_EST=""5"" ID_ASP=""13"" CONCLUSION=""TRUE"" /><ASIGNACION ID="""" ID_EST=""5"" ID_ASP=""3"" CONCLUSION=""TRUE"" />")
         Dim main = StartMain()
         Try
             ClickMenu(main, "mnuEstEstudiante")
@@ -144,9 +144,16 @@ Public Class DataScreenTests
             Row(f, "5")
             Answers.Enqueue(Press("Yes"))
             Click(f, "btBorrar")
+            ' nothing is selected now, so his part types are no longer listed
+            Assert.Empty(Ctl(Of ListView)(f, "lvDetalle").Items)
             add("Rosa")
             Click(f, "btGuardar")
+            ' following Rosa, then adding a student, keeps her row hers
+            Row(f, LoadXml("DATA.xml").SelectSingleNode("//ESTUDIANTE/@ID").Value)
+            Click(f, "btSeguimiento")
+            Application.OpenForms.OfType(Of frmSeguimiento)().Single().Dispose()
             add("Temporal")
+            Assert.Equal({"Rosa", "Temporal"}, Ctl(Of ListView)(f, "lvLista").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).ToArray())
             Answers.Enqueue(Press("Yes"))
             Click(f, "btCancelar")
             add("Eva")
@@ -254,6 +261,10 @@ Public Class DataScreenTests
                 Fill(f, "txtNombreD=Punto " & asp, "txtPagina=12", "txtDetalle=Detalle")
                 Click(f, "btSiModificarD")
             Next
+            ' with no aspect selected, no aspect's points are listed
+            Ctl(Of ListView)(f, "lvLista").SelectedItems.Clear()
+            Pump(50)
+            Assert.Empty(Ctl(Of ListView)(f, "lvDetalle").Items)
             Row(f, "2")
             Click(f, "btModificar")
             Fill(f, "txtImplica=Hablar sin prisa")

@@ -53,4 +53,12 @@ Public Class LibraryTests
         Assert.StartsWith("> ", lv.Columns(1).Text)
     End Sub
 
+    <Fact>
+    Public Sub TextWrittenToAFileIsReadBackWithItsAccents()
+        ' WriteFile writes UTF-8 without a byte order mark, as frmHtml's copy of a page is written
+        Dim file = DataPath("acentos.html")
+        Assert.True(WriteFile(file, "Año, canción y pequeño"))
+        Assert.Equal("Año, canción y pequeño", ReadFile(file))
+    End Sub
+
 End Class

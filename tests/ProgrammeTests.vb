@@ -107,6 +107,15 @@ Public Class ProgrammeTests
             Assert.Equal(4, LoadXml("SCHOOL.xml").SelectNodes("//CANTICOS/*[contains(@FECHA,'03/2027')]").Count)
             Dim week = CType(LoadXml("SCHOOL.xml").SelectSingleNode("//CANTICOS/*[@FECHA='04/02/2027']"), XmlElement)
             Assert.Equal({"34", "Semana de prueba", "TRUE"}, {week.GetAttribute("NUMERO"), week.GetAttribute("DETALLE"), week.GetAttribute("VISITA")})
+            ' an edit left unsaved: closing asks (SAVEONCLOSE is on), and Yes saves it
+            Member(Of DateTimePicker)(f, "dtFecha").Value = New Date(2027, 3, 25)
+            lv.Items(0).Selected = True
+            Click(f, "btModificar")
+            Member(Of TextBox)(f, "txtTitulo").Text = "Génesis 4"
+            Click(f, "btSiModificar")
+            Answers.Enqueue(Press("Yes"))
+            Click(f, "btCerrar")
+            Assert.Equal("1:Génesis 4", Parts("25/03/2027")(0))
         Finally
             CloseMain(main)
         End Try
