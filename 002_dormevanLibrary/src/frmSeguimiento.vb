@@ -67,12 +67,7 @@ Public Class frmSeguimiento
 #Region " Sub Form "
 
 	Private Sub LoadData()
-		Dim ThreadQueue(2) As System.Threading.Thread
-
 		' The icons and move events are set up on the form's thread, before the lists are loaded.
-		ThreadQueue(0) = New System.Threading.Thread(AddressOf LoadIcons)
-		ThreadQueue(1) = New System.Threading.Thread(AddressOf AsigMoveEvents)
-
 		LoadIcons()
 		AsigMoveEvents()
 

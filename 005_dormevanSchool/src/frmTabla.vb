@@ -53,17 +53,11 @@ Public Class frmTabla
     End Sub
 
     Private Sub LoadData()
-        Dim m_Thread(4) As Threading.Thread
         'Cargar los iconos
-        m_Thread(1) = New Threading.Thread(AddressOf LoadIcons)
-        'Asignar los eventos que necesita la ventana para moverse
-        m_Thread(2) = New Threading.Thread(AddressOf AsignaMoveEvents)
-        'Asignar el eventos del la tecla F5
-        m_Thread(3) = New Threading.Thread(AddressOf AsignaF5)
-
-
         LoadIcons()
+        'Asignar los eventos que necesita la ventana para moverse
         AsignaMoveEvents()
+        'Asignar el eventos del la tecla F5
         AsignaF5()
 
 
